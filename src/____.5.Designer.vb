@@ -1,0 +1,50 @@
+Partial Class 绿色笔记
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 添加照片AToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 清除照片DToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureNode As System.Windows.Forms.PictureBox
+    Friend WithEvents ContextMenuStrip_Album As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 自动缩放ZToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 导出图片EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 删除图片DToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 替换HToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 查找FCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全部导出AToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 清空图片CToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparatorC3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 段落格式GCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 字体格式WCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 清除密码CM As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 加密记录JM As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 系统SToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 修改密码XToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 清除密码QToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 合并子级EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 上一节ToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents 下一节ToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents 展开节点ToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStrip_ConText As System.Windows.Forms.ToolStrip
+    Friend WithEvents 新建NToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 打开OToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 保存SToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparatorT1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 撤销UToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 重做RToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparatorT2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 剪切UToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 复制CToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 粘贴PToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparatorT3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparatorS1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 压缩数据CToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 占位符ToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents 内容ToolStripProgressBar As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents 进度ToolStripProgressBar As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents 撤销UCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparatorC1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparatorC4 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents ContextMenuStrip_Context As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 添加图片TToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 段落格式ToolStripButton As System.Windows.Forms.ToolStripSplitButton
+End Class
