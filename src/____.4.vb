@@ -93,7 +93,7 @@ Partial Public Class 绿色笔记
             Dim ReadNPCnn As New OleDbConnection(AccessConnectionString)
             ReadNPCnn.Open()
             Dim ReadNPCmd As New OleDbDataAdapter(ReadNPSQL, ReadNPCnn)
-            ReadNPCmd.SelectCommand.Parameters.AddWithValue("?", TreeView_Cata.SelectedNode.Name)
+            ReadNPCmd.SelectCommand.Parameters.AddWithValue("?", SNodeID)
             ReadNPCnn.Close()
             Dim ReadNPTable As New DataSet()
             ReadNPCmd.Fill(ReadNPTable)
@@ -343,6 +343,7 @@ Partial Public Class 绿色笔记
             MyCmd.Parameters.Add(New OleDbParameter())
             MyCmd.Parameters(0).Value = ConText.Rtf
             MyCmd.Parameters.AddWithValue("?", TreeView_Cata.SelectedNode.Name)
+            MyCmd.ExecuteNonQuery()
             MyCnn.Close()
         Catch ex As Exception
             MsgBox(ex.Message, , "节点保存")

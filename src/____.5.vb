@@ -15,6 +15,7 @@ Partial Public Class 绿色笔记
     ''' </summary>
     Public AccessDB As String
     Public AccessConnectionString As String
+    Public AccessPassStr As String
 
     Private PicCStr As String
 
@@ -48,6 +49,12 @@ Partial Public Class 绿色笔记
 
     <DllImport("kernel32.dll", EntryPoint:="SetProcessWorkingSetSize", CharSet:=CharSet.Auto, SetLastError:=True)> _
     Private Shared Function SetProcessWorkingSetSize(procHandle As IntPtr, min As Integer, max As Integer) As Boolean
+    End Function
+    <DllImport("user32.dll", EntryPoint:="RegisterHotKey", SetLastError:=True)> _
+    Private Shared Function RegisterHotKey(hWnd As IntPtr, id As Integer, fsModifiers As Integer, vk As Integer) As Boolean
+    End Function
+    <DllImport("user32.dll", EntryPoint:="UnregisterHotKey", SetLastError:=True)> _
+    Private Shared Function UnRegisterHotKey(hWnd As IntPtr, id As Integer) As Boolean
     End Function
 
 #Region "查找节点路径"
@@ -269,13 +276,12 @@ Partial Public Class 绿色笔记
         If ADLink Is Nothing Then
             Exit Sub
         End If
-        ' Items are split on vbCr alone, so every item after the first still starts with the vbLf
-        ' that GetUrl put between entries. An empty item opens the shop home page instead of an
-        ' item page.
-        If ADLink.Split(vbCr)(ADIndex) = "" Then
+        ' Items are split on vbCr and trimmed, which drops the vbLf that GetUrl put between
+        ' entries. An empty item opens the shop home page instead of an item page.
+        If ADLink.Split(vbCr)(ADIndex).Trim = "" Then
             Process.Start("http://notes-shop.example/")
         Else
-            Process.Start("http://item.taobao.com/item.htm?" & ADLink.Split(vbCr)(ADIndex))
+            Process.Start("http://item.taobao.com/item.htm?" & ADLink.Split(vbCr)(ADIndex).Trim)
         End If
     End Sub
 #End Region
@@ -557,7 +563,7 @@ Partial Public Class 绿色笔记
 
 #Region "窗口关闭"
     '窗口关闭
-    Private Sub Main_Form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Main_Form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Settings are written before the note save and before hiding, so they persist even if the
         ' save fails.
         SaveReg() '保存设置

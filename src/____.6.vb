@@ -7,10 +7,10 @@ Partial Public Class 绿色笔记
     Inherits System.Windows.Forms.Form
 
     Dim MyPage As String
-    Dim OneOpenFileDialog As OpenFileDialog
-    Dim OneFontDialog As FontDialog
-    Dim OneSaveFileDialog As SaveFileDialog
-    Dim OneFolderBrowser As FolderBrowserDialog
+    Dim OneOpenFileDialog As New OpenFileDialog
+    Dim OneFontDialog As New FontDialog
+    Dim OneSaveFileDialog As New SaveFileDialog
+    Dim OneFolderBrowser As New FolderBrowserDialog
     Dim TempFont As Font
     Dim TempColor As Color
 
@@ -19,7 +19,7 @@ Partial Public Class 绿色笔记
     ''' folder that sends F4 to the focused window, starts it, and ends this process before the form
     ''' is used.
     ''' </summary>
-    Private Sub Form_GetKill_Load(ByVal sender As Object, ByVal e As System.EventArgs) '删除多实例
+    Private Sub Form_GetKill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load '删除多实例
         If Me.RunningInstance Then
             Dim FilePath As String
             Dim IniStr As String
@@ -34,11 +34,13 @@ Partial Public Class 绿色笔记
             End
         End If
     End Sub
-    Sub Main_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub Main_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             GetAllDB()
             PassWordTest()
             PassWordCheck()
+            MyPage = ReadCfg("MyPage")
+            NewVerUrl = ReadCfg("NewVerUrl")
             Call GetUrl(MyPage) '获取数据库启动页面
             Notify_隐藏窗口.Checked = False '标记窗口隐藏未启用
             NotifyIcon_Key.Visible = True '专门显示的托盘图标

@@ -432,7 +432,7 @@ Partial Public Class 绿色笔记
         End Try
     End Sub
 
-    Private Sub 导出图库AToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 导出图库AToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 导出图库AToolStripMenuItem.Click
         Try
             OneFolderBrowser.RootFolder = Environment.SpecialFolder.Desktop
             OneFolderBrowser.ShowNewFolderButton = True

@@ -144,14 +144,14 @@ Partial Public Class 绿色笔记
         PictureNode.Focus()
     End Sub
 
-    Private Sub MainFormR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MainFormR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PictureNode.Top = 0
         PictureNode.Left = 0
         PictureNode.Height = ConBoder.Panel2.Height
         PictureNode.Width = ConBoder.Panel2.Width
     End Sub
 
-    Private Sub Main_Form_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Main_Form_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         PictureNode.Top = 0
         PictureNode.Left = 0
         PictureNode.Height = ConBoder.Panel2.Height

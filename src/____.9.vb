@@ -93,7 +93,7 @@ Partial Public Class 绿色笔记
     Private Sub Notify_联系作者_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Notify_联系作者.Click
         帮助信息.ShowDialog()
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '第一个参数存放标识句柄，第二个参数存放热键标识，第三个开关修饰键，第四个存放规定热键虚拟键值
         RegisterHotKey(Handle, 1, 0, Keys.F4)
         RegisterHotKey(Handle, 2, 2, Keys.D1)
@@ -103,7 +103,7 @@ Partial Public Class 绿色笔记
         RegisterHotKey(Handle, 6, 1, Keys.D4)
         RegisterHotKey(Handle, 7, 1, Keys.D3)
     End Sub
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         '第一个参数存放标识句柄，第二个参数存放热键标识
         UnRegisterHotKey(Handle, 1)
         UnRegisterHotKey(Handle, 2)
