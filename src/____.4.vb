@@ -219,7 +219,8 @@ Partial Public Class 绿色笔记
             ' children from the database, so a clone inserted earlier would be wiped by that
             ' reload.
             DropNode.Expand()
-            DropNode.Nodes.Insert(index, newNode)
+            ' The position is kept within the reloaded children, as Windows' TreeView does.
+            DropNode.Nodes.Insert(Math.Min(index, DropNode.Nodes.Count), newNode)
             Dim SNodeID, SParentID As String
             SNodeID = .SelectedNode.Name
             SParentID = DropNode.Name
