@@ -44,17 +44,26 @@ Public Class 查找替换
         Label3.Top = Button_FNext.Top
     End Sub
 
+    ''' <summary>
+    ''' Finds from 起点 and selects the match. Mono's RichTextBox.Find only returns where the match
+    ''' is, where Windows' also selects it, and replacing works on the selection.
+    ''' </summary>
+    Private Function FindText(ByVal 起点 As Integer) As Integer
+        FindText = 绿色笔记.ConText.Find(TextBox_F.Text, 起点, RichTextBoxFinds.None)
+        If FindText <> -1 Then 绿色笔记.ConText.Select(FindText, TextBox_F.Text.Length)
+    End Function
+
     Private Sub Button_FNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_FNext.Click
         ' Start one past the selection so a match already selected is skipped, and check the
         ' length first because Find throws when the start is beyond the text.
         Dim 起点 As Integer = 绿色笔记.ConText.SelectionStart + 1
-        If 起点 > 绿色笔记.ConText.TextLength OrElse 绿色笔记.ConText.Find(TextBox_F.Text, 起点, RichTextBoxFinds.None) = -1 Then Label3.Text = "查找结束！"
+        If 起点 > 绿色笔记.ConText.TextLength OrElse FindText(起点) = -1 Then Label3.Text = "查找结束！"
     End Sub
 
     Private Sub Button_R_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_R.Click
         ' Search from the selection start so the match just selected by Find Next is the one
         ' replaced.
-        If 绿色笔记.ConText.Find(TextBox_F.Text, 绿色笔记.ConText.SelectionStart, RichTextBoxFinds.None) = -1 Then
+        If FindText(绿色笔记.ConText.SelectionStart) = -1 Then
             Label3.Text = "查找结束！"
         Else
             绿色笔记.ConText.SelectedText = TextBox_R.Text
@@ -64,7 +73,7 @@ Public Class 查找替换
     Private Sub Button_RA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_RA.Click
         ' Each replacement leaves the caret after the inserted text, so the next search never
         ' re-matches it; matches before the selection are not replaced.
-        Do While 绿色笔记.ConText.Find(TextBox_F.Text, 绿色笔记.ConText.SelectionStart, RichTextBoxFinds.None) <> -1
+        Do While FindText(绿色笔记.ConText.SelectionStart) <> -1
             绿色笔记.ConText.SelectedText = TextBox_R.Text
         Loop
     End Sub
