@@ -164,7 +164,7 @@ Namespace Global.System.Data.OleDb
         Friend Function Prepare() As SqliteCommand
             If Connection.Engine Is Nothing Then Throw New InvalidOperationException("The connection is closed.")
             Dim Cmd As SqliteCommand = Connection.Engine.CreateCommand()
-            Cmd.CommandText = Regex.Replace(CommandText, "#([^#]+)#", Function(m) "'" & JetDate(m.Groups(1).Value) & "'")
+            Cmd.CommandText = Regex.Replace(CommandText, "#([^#]+)#", AddressOf DateLiteral)
             Dim DateMarks As List(Of Integer) = DateParameters()
             For i As Integer = 0 To Parameters.Count - 1
                 Dim Value As Object = Parameters(i).Value
@@ -172,6 +172,12 @@ Namespace Global.System.Data.OleDb
                 Cmd.Parameters.Add(New SqliteParameter With {.Value = If(Value, DBNull.Value)})
             Next
             Return Cmd
+        End Function
+
+        ' A #date# literal as SQLite's date text; Jet refuses one that is no date.
+        Private Shared Function DateLiteral(ByVal Literal As Match) As String
+            If Not IsDate(Literal.Groups(1).Value) Then Throw New Exception("Syntax error in date in query expression '" & Literal.Value & "'.")
+            Return "'" & JetDate(Literal.Groups(1).Value) & "'"
         End Function
 
         ' Jet's date/time values as SQLite keeps them.

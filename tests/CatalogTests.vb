@@ -128,7 +128,7 @@ Public Class CatalogTests
     ''' </summary>
     Friend Shared Function Picture(ByVal Colour As Color) As String
         Dim FileName = IO.Path.Combine(IO.Path.GetTempPath(), "pic" & Colour.Name & ".png")
-        Using B As New Bitmap(30, 20)
+        Using B As New Bitmap(200, 150)
             Using G = Graphics.FromImage(B)
                 G.Clear(Colour)
             End Using

@@ -30,6 +30,8 @@ Module Program
                                    For Each Window As Form In Application.OpenForms
                                        If Not Window.Modal OrElse Not Window.Visible OrElse Answered.Contains(Window) Then Continue For
                                        Answered.Add(Window)
+                                       ' A window shown again after it was closed is answered again.
+                                       AddHandler Window.VisibleChanged, Sub() If Not Window.Visible Then Answered.Remove(Window)
                                        Dim Text As FieldInfo = Window.GetType().GetField("msgbox_text", Hidden)
                                        Seen.Add(If(Text Is Nothing, Window.Text, CStr(Text.GetValue(Window))))
                                        Dim Answer As Action(Of Form) = If(Seen.Count <= Answers.Length, Answers(Seen.Count - 1), Reply(DialogResult.OK))
