@@ -417,8 +417,8 @@ Partial Public Class 绿色笔记
                         Dim t As Image = Image.FromStream(New MemoryStream(CType(bin, Byte()), True), True)
                         ' Files are named from the node title plus the row position, for example
                         ' Trip0.jpg and Trip1.jpg. The .jpg suffix does not change the format
-                        ' written.
-                        t.Save(SavePath & "\" & CheckPath(TreeView_Cata.SelectedNode.Text) & i & ".jpg")
+                        ' written. Image.Save takes its path as it is, so it is joined with Path.Combine.
+                        t.Save(Path.Combine(SavePath, CheckPath(TreeView_Cata.SelectedNode.Text) & i & ".jpg"))
                     Next
                     内容ToolStripProgressBar.Value = 0
                     总字数ToolStripStatusLabel.Visible = True
@@ -461,7 +461,7 @@ Partial Public Class 绿色笔记
                         If i <= 内容ToolStripProgressBar.Maximum Then 内容ToolStripProgressBar.Value = i
                         Dim bin As Object = DS.Tables(0).Rows(i).Item("图片")
                         Dim t As Image = Image.FromStream(New MemoryStream(CType(bin, Byte()), True), True)
-                        t.Save(SavePath & "\" & CheckPath(TreeView_Cata.SelectedNode.Text) & i & ".jpg")
+                        t.Save(Path.Combine(SavePath, CheckPath(TreeView_Cata.SelectedNode.Text) & i & ".jpg"))
                     Next
                     内容ToolStripProgressBar.Value = 0
                     总字数ToolStripStatusLabel.Visible = True

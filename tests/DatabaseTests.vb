@@ -71,7 +71,7 @@ Public Class DatabaseTests
         Dim Big = Note(Main, Main.TreeView_Cata.Nodes(0), "big", New String("x"c, 300000))
         Note(Main, Main.TreeView_Cata.Nodes(0), "small", "kept")
         UI(Sub() Main.DelNode(Big.Name))
-        Dim Trash = IO.Path.Combine(IO.Path.GetTempPath(), "trash" & Guid.NewGuid.ToString("N"))
+        Dim Trash = TempFolder()
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Trash)
         Dim Seen = Dialogs(Sub() Main.压缩数据CToolStripMenuItem.PerformClick())
         Assert.Single(Seen)

@@ -65,6 +65,34 @@ Module Program
     End Function
 
     ''' <summary>
+    ''' Types the file name into a file dialog and presses its Open or Save button.
+    ''' </summary>
+    Function ChooseFile(ByVal FileName As String) As Action(Of Form)
+        Return Sub(Window)
+                   Dim Parts = Descendants(Window)
+                   ' The second plain box below the file list is the file name; the first is the type.
+                   Parts.Where(Function(c) c.GetType() Is GetType(ComboBox))(1).Text = FileName
+                   CType(Parts.First(Function(c) TypeOf c Is Button AndAlso {"&Open", "&Save", "Open", "Save"}.Contains(c.Text)), Button).PerformClick()
+               End Sub
+    End Function
+
+    Private Function Descendants(ByVal Parent As Control) As List(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c))).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Puts the folder into the main form's folder dialog, for a user to accept with OK.
+    ''' </summary>
+    Sub PickFolder(ByVal Main As 绿色笔记.绿色笔记, ByVal Path As String)
+        IO.Directory.CreateDirectory(Path)
+        CType(GetType(绿色笔记.绿色笔记).GetField("OneFolderBrowser", Hidden).GetValue(Main), FolderBrowserDialog).SelectedPath = Path
+    End Sub
+
+    Function TempFolder() As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "绿色笔记" & Guid.NewGuid.ToString("N"))
+    End Function
+
+    ''' <summary>
     ''' Runs the action on the form thread and fails when it opens any modal window.
     ''' </summary>
     Sub UI(ByVal Action As Action)

@@ -1,0 +1,63 @@
+Public Class FileTests
+    <Fact>
+    Sub SaveAsAndOpenThroughTheirDialogs()
+        Dim Main = Fresh()
+        Note(Main, Main.TreeView_Cata.Nodes(0), "a:b", "to disk")
+        Dim Dir = TempFolder()
+        IO.Directory.CreateDirectory(Dir)
+        Dim Seen = Dialogs(Sub() Main.另存为AToolStripMenuItem.PerformClick(), ChooseFile(Dir & "/ab.rtf"))
+        Assert.Equal({"保存"}, Seen)
+        Assert.StartsWith("{\rtf", IO.File.ReadAllText(IO.Path.Combine(Dir, "ab.rtf")))
+        IO.File.WriteAllText(IO.Path.Combine(Dir, "in.txt"), "from disk")
+        Dialogs(Sub() Main.打开OToolStripButton.PerformClick(), ChooseFile(Dir & "/in.txt"))
+        UI(Sub() Assert.Equal("from disk", Main.ConText.Text))
+    End Sub
+
+    <Fact>
+    Sub BatchImportMakesChildrenOfTextAndRtfFilesAndBatchExportWritesThemBack()
+        Dim Main = Fresh()
+        Dim Parent = Note(Main, Main.TreeView_Cata.Nodes(0), "parent", "")
+        Dim Source = TempFolder()
+        IO.Directory.CreateDirectory(Source)
+        IO.File.WriteAllText(IO.Path.Combine(Source, "plain.txt"), "plain text")
+        UI(Sub()
+               Main.ConText.Text = "rich text"
+               Main.ConText.SaveFile(IO.Path.Combine(Source, "rich.rtf"))
+           End Sub)
+        IO.File.WriteAllText(IO.Path.Combine(Source, "other.log"), "skipped")
+        Dim Target = TempFolder()
+        UI(Sub() PickFolder(Main, Source))
+        Dialogs(Sub() Main.批量导入ToolStripMenuItem.PerformClick())
+        UI(Sub()
+               Assert.Equal({"plain", "rich"}, Live(Main, Parent).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t))
+               Main.TreeView_Cata.SelectedNode = Live(Main, Parent)
+               PickFolder(Main, Target)
+           End Sub)
+        Dialogs(Sub() Main.导出EToolStripMenuItem.PerformClick())
+        Dim Written = IO.Directory.GetFiles(Target).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f)
+        Assert.Equal({"烂笔头parentplain.rtf", "烂笔头parentrich.rtf"}, Written)
+        Assert.Contains("rich text", IO.File.ReadAllText(IO.Path.Combine(Target, "烂笔头parentrich.rtf")))
+    End Sub
+
+    <Fact>
+    Sub PicturesAreExportedOneAllOfTheNodeAndTheWholeGallery()
+        Dim Main = Fresh()
+        Dim A = Note(Main, Main.TreeView_Cata.Nodes(0), "a", "")
+        Dim B = Note(Main, Main.TreeView_Cata.Nodes(0), "b", "")
+        Dim One = TempFolder(), Node = TempFolder(), Gallery = TempFolder()
+        IO.Directory.CreateDirectory(One)
+        UI(Sub()
+               Main.AddPic({CatalogTests.Picture(Color.Red), CatalogTests.Picture(Color.Blue)}, A.Name)
+               Main.AddPic({CatalogTests.Picture(Color.Lime)}, B.Name)
+               Main.TreeView_Cata.SelectedNode = Live(Main, A)
+           End Sub)
+        Dialogs(Sub() Main.导出图片EToolStripMenuItem.PerformClick(), ChooseFile(One & "/shown.png"))
+        Assert.Equal(Color.Red.ToArgb, New Bitmap(IO.Path.Combine(One, "shown.png")).GetPixel(1, 1).ToArgb)
+        UI(Sub() PickFolder(Main, Node))
+        Dialogs(Sub() Main.全部导出AToolStripMenuItem.PerformClick())
+        Assert.Equal({"a0.jpg", "a1.jpg"}, IO.Directory.GetFiles(Node).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f))
+        UI(Sub() PickFolder(Main, Gallery))
+        Dialogs(Sub() Main.导出图库AToolStripMenuItem.PerformClick())
+        Assert.Equal(3, IO.Directory.GetFiles(Gallery).Length)
+    End Sub
+End Class
