@@ -20,11 +20,12 @@ Partial Public Class 绿色笔记
     Private PicCStr As String
 
     '记录选择过的节点
-    Public Remember As String
+    Public Remember As String = ""
     ''' <summary>
-    ''' Remember and MarkRemember are persisted to the registry by SaveReg.
+    ''' Remember and MarkRemember are persisted to the registry by SaveReg, which cannot store
+    ''' Nothing: both start empty until a node is selected.
     ''' </summary>
-    Public MarkRemember As String
+    Public MarkRemember As String = ""
     Dim SearchStr As String
     ' 广告链接
     Dim ADLink As String

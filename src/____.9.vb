@@ -15,6 +15,7 @@ Partial Public Class 绿色笔记
     Public Const WM_HOTKEY As Integer = &H312 '热键消息因子 0x0312
     '1<<0为Alt 1<<1为Ctrl 1<<2为Shift 1<<3为Win徽标根据规则相加可组合任意组合热键。
     Private Sub TreeView_Mark_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView_Mark.AfterSelect
+        MarkRemember = e.Node.Name
         ' Only depth-2 nodes are read as notes; shallower nodes just update the status label.
         If e.Node.Level = 2 Then '如果选中一个项再读取节点文件
             ReadNode(e.Node.Name)

@@ -23,39 +23,41 @@ Module Program
         Dim Seen As New List(Of String)
         Dim Answered As New HashSet(Of Form)
         Dim Failure As Exception = Nothing
-        Invoker.Invoke(Sub()
-                           Dim Watch As New Windows.Forms.Timer With {.Interval = 50}
-                           AddHandler Watch.Tick,
-                               Sub()
-                                   For Each Window As Form In Application.OpenForms
-                                       If Not Window.Modal OrElse Not Window.Visible OrElse Answered.Contains(Window) Then Continue For
-                                       Answered.Add(Window)
-                                       ' A window shown again after it was closed is answered again.
-                                       AddHandler Window.VisibleChanged, Sub() If Not Window.Visible Then Answered.Remove(Window)
-                                       Dim Text As FieldInfo = Window.GetType().GetField("msgbox_text", Hidden)
-                                       Seen.Add(If(Text Is Nothing, Window.Text, CStr(Text.GetValue(Window))))
-                                       Dim Answer As Action(Of Form) = If(Seen.Count <= Answers.Length, Answers(Seen.Count - 1), Reply(DialogResult.OK))
-                                       ' Answered later, so that a window the answer opens is watched too.
-                                       Invoker.BeginInvoke(Sub()
-                                                               Try
-                                                                   Answer(Window)
-                                                               Catch ex As Exception
-                                                                   Failure = ex
-                                                                   Window.DialogResult = DialogResult.Cancel
-                                                               End Try
-                                                           End Sub)
-                                       Exit For
-                                   Next
-                               End Sub
-                           Watch.Start()
-                           Try
-                               Action()
-                           Catch ex As Exception
-                               Failure = ex
-                           Finally
-                               Watch.Dispose()
-                           End Try
-                       End Sub)
+        Dim Pending = Invoker.BeginInvoke(Sub()
+                                       Dim Watch As New Windows.Forms.Timer With {.Interval = 50}
+                                       AddHandler Watch.Tick,
+                                           Sub()
+                                               For Each Window As Form In Application.OpenForms
+                                                   If Not Window.Modal OrElse Not Window.Visible OrElse Answered.Contains(Window) Then Continue For
+                                                   Answered.Add(Window)
+                                                   ' A window shown again after it was closed is answered again.
+                                                   AddHandler Window.VisibleChanged, Sub() If Not Window.Visible Then Answered.Remove(Window)
+                                                   Dim Text As FieldInfo = Window.GetType().GetField("msgbox_text", Hidden)
+                                                   Seen.Add(If(Text Is Nothing, Window.Text, CStr(Text.GetValue(Window))))
+                                                   Dim Answer As Action(Of Form) = If(Seen.Count <= Answers.Length, Answers(Seen.Count - 1), Reply(DialogResult.OK))
+                                                   ' Answered later, so that a window the answer opens is watched too.
+                                                   Invoker.BeginInvoke(Sub()
+                                                                           Try
+                                                                               Answer(Window)
+                                                                           Catch ex As Exception
+                                                                               Failure = ex
+                                                                               Window.DialogResult = DialogResult.Cancel
+                                                                           End Try
+                                                                       End Sub)
+                                                   Exit For
+                                               Next
+                                           End Sub
+                                       Watch.Start()
+                                       Try
+                                           Action()
+                                       Catch ex As Exception
+                                           Failure = ex
+                                       Finally
+                                           Watch.Dispose()
+                                       End Try
+                                   End Sub)
+        ' A form thread that does not answer fails the test rather than the whole run.
+        If Not Pending.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("the form thread did not answer")
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
         Return Seen
     End Function
@@ -116,7 +118,7 @@ Module Program
         UIThread.SetApartmentState(ApartmentState.STA)
         UIThread.IsBackground = True
         UIThread.Start()
-        Ready.WaitOne()
+        If Not Ready.WaitOne(60000) Then Throw New TimeoutException("the form thread did not start")
     End Sub
 
     ''' <summary>

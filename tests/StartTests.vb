@@ -19,6 +19,7 @@ Public Class StartTests
                SaveSetting("MyNote", "TextMark", "LastText", "6")
                SaveSetting("MyNote", "FormTop", "TopMost", "True")
                SaveSetting("MyNote", "FormSize", "Width", "700")
+               Main.AddCfgItem("NewVerUrl", "http://updates.notes.example/")
                Using Again As New 绿色笔记.绿色笔记
                    Again.Show()
                    Assert.Equal(Last.Name, Again.TreeView_Cata.SelectedNode.Name)
@@ -26,6 +27,7 @@ Public Class StartTests
                    Assert.Equal(6, Again.ConText.SelectionStart)
                    Assert.True(Again.TopMost)
                    Assert.Equal(700, Again.Width)
+                   Assert.Equal("http://updates.notes.example/", Again.NewVerUrl)
                    Again.NotifyIcon_Key.Visible = False
                End Using
                SaveSetting("MyNote", "FormTop", "TopMost", "False")
