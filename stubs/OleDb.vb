@@ -44,7 +44,8 @@ Namespace Global.System.Data.OleDb
             If Not IO.File.Exists(FileName) Then Throw New Exception("Could not find file '" & FileName & "'.")
             Engine = New SqliteConnection("Data Source=" & FileName)
             Engine.Open()
-            If StoredPassword() <> "" AndAlso If(Setting("Jet OLEDB:Database Password"), "") <> StoredPassword() Then
+            Dim Password As String = StoredPassword()
+            If Password <> "" AndAlso If(Setting("Jet OLEDB:Database Password"), "") <> Password Then
                 Close()
                 Throw New Exception("Not a valid password.")
             End If

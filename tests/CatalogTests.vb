@@ -122,18 +122,4 @@ Public Class CatalogTests
                Assert.Equal("当前:a1 (1)", Main.当前ToolStripStatusLabel.Text)
            End Sub)
     End Sub
-
-    ''' <summary>
-    ''' A small picture file of one colour.
-    ''' </summary>
-    Friend Shared Function Picture(ByVal Colour As Color) As String
-        Dim FileName = IO.Path.Combine(IO.Path.GetTempPath(), "pic" & Colour.Name & ".png")
-        Using B As New Bitmap(200, 150)
-            Using G = Graphics.FromImage(B)
-                G.Clear(Colour)
-            End Using
-            B.Save(FileName, Imaging.ImageFormat.Png)
-        End Using
-        Return FileName
-    End Function
 End Class

@@ -14,7 +14,7 @@ Public Class PictureTests
         Dim Main = Fresh()
         Dim Node = Note(Main, Main.TreeView_Cata.Nodes(0), "album", "")
         UI(Sub()
-               Dim Files = {CatalogTests.Picture(Color.Red), CatalogTests.Picture(Color.Blue), CatalogTests.Picture(Color.Lime)}
+               Dim Files = {Picture(Color.Red), Picture(Color.Blue), Picture(Color.Lime)}
                Raise(Main.PictureNode, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, Files), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
                Main.TreeView_Cata.SelectedNode = Main.TreeView_Cata.Nodes(0)
                Main.TreeView_Cata.SelectedNode = Live(Main, Node)

@@ -215,4 +215,18 @@ Module Program
            End Sub)
         Return Node
     End Function
+
+    ''' <summary>
+    ''' A small picture file of one colour.
+    ''' </summary>
+    Function Picture(ByVal Colour As Color) As String
+        Dim FileName = IO.Path.Combine(IO.Path.GetTempPath(), "pic" & Colour.Name & ".png")
+        Using B As New Bitmap(200, 150)
+            Using G = Graphics.FromImage(B)
+                G.Clear(Colour)
+            End Using
+            B.Save(FileName, Imaging.ImageFormat.Png)
+        End Using
+        Return FileName
+    End Function
 End Module

@@ -13,7 +13,7 @@ Public Class SearchHistoryTests
         Dim Deep = Note(Main, Folder, "deep", "the Needle is here")
         Note(Main, Main.TreeView_Cata.Nodes(0), "needle title", "nothing")
         UI(Sub()
-               Main.AddPic({CatalogTests.Picture(Color.Blue)}, Deep.Name)
+               Main.AddPic({Picture(Color.Blue)}, Deep.Name)
                Main.TreeView_Cata.SelectedNode = Nothing
                Main.Tab_Tree.SelectedIndex = 1
                Search(Main, "needle")
