@@ -20,7 +20,7 @@ Public Class PictureTests
                Main.TreeView_Cata.SelectedNode = Live(Main, Node)
                Assert.Equal("当前:album (1,3)", Main.当前ToolStripStatusLabel.Text)
                Assert.Equal(Color.Red.ToArgb, Colour(Main))
-               Assert.True(Main.ConBoder.SplitterDistance < Main.ConBoder.Height - 25)
+               Assert.True(Main.ConBoder.SplitterDistance < Main.ConBoder.Height - 25, "the picture pane is open")
                ' The left third steps on, the right third back, both wrapping round.
                Dim Width = Main.PictureNode.Width
                ClickAt(Main, 1)
@@ -28,10 +28,12 @@ Public Class PictureTests
                ClickAt(Main, Width - 1)
                ClickAt(Main, Width - 1)
                Assert.Equal(Color.Lime.ToArgb, Colour(Main))
-               ' The wheel enlarges the picture; a double-click in the middle folds the pane.
+               ' The wheel enlarges the picture as laid out in the pane; a double-click in the
+               ' middle folds the pane.
+               Raise(Main.ConBoder, "OnSplitterMoved", New SplitterEventArgs(0, 0, 0, 0))
                Dim Height = Main.PictureNode.Height
                Raise(Main.PictureNode, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, Width \ 2, 5, 120))
-               Assert.True(Main.PictureNode.Height > Height)
+               Assert.True(Main.PictureNode.Height > Height, "the picture grows: " & Height & " to " & Main.PictureNode.Height)
                Raise(Main.PictureNode, "OnDoubleClick", EventArgs.Empty)
                Assert.Equal(0, Main.ConBoder.SplitterDistance)
                Raise(Main.PictureNode, "OnDoubleClick", EventArgs.Empty)

@@ -180,7 +180,12 @@ Module Program
                If Main.Visible Then
                    Main.GetAllDB()
                Else
-                   SaveSetting("MyNote", "TreeNode", "Selected", "")
+                   ' The first start of the run begins from no settings, as on a new machine.
+                   Try
+                       DeleteSetting("MyNote")
+                   Catch ex As ArgumentException
+                   End Try
+                   SaveSetting("MyNote", "DBSel", "DBName", "Note")
                    Main.Show()
                End If
                Main.Tab_Tree.SelectedIndex = 0
