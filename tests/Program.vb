@@ -104,21 +104,31 @@ Module Program
 
     Private Sub StartUI()
         Dim Ready As New ManualResetEvent(False)
+        Dim Failure As Exception = Nothing
         UIThread = New Thread(Sub()
-                                  Invoker = New Control()
-                                  Invoker.CreateControl()
-                                  Dim Handle As IntPtr = Invoker.Handle
-                                  ' My.Application.Info describes the entry assembly, which is the
-                                  ' test host here: point it at the program, as when part.exe runs.
-                                  GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Hidden) _
-                                      .SetValue(绿色笔记.My.MyProject.Application, New ApplicationServices.AssemblyInfo(GetType(绿色笔记.绿色笔记).Assembly))
-                                  Ready.Set()
-                                  Application.Run()
+                                  Try
+                                      Invoker = New Control()
+                                      Invoker.CreateControl()
+                                      Dim Handle As IntPtr = Invoker.Handle
+                                      ' My.Application.Info describes the entry assembly, which is the
+                                      ' test host here: point it at the program, as when part.exe runs.
+                                      GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Hidden) _
+                                          .SetValue(绿色笔记.My.MyProject.Application, New ApplicationServices.AssemblyInfo(GetType(绿色笔记.绿色笔记).Assembly))
+                                  Catch ex As Exception
+                                      Failure = ex
+                                  Finally
+                                      Ready.Set()
+                                  End Try
+                                  If Failure Is Nothing Then Application.Run()
                               End Sub)
         UIThread.SetApartmentState(ApartmentState.STA)
         UIThread.IsBackground = True
         UIThread.Start()
         If Not Ready.WaitOne(60000) Then Throw New TimeoutException("the form thread did not start")
+        If Failure IsNot Nothing Then
+            UIThread = Nothing
+            Throw New Exception("the form thread did not start: " & Failure.ToString, Failure)
+        End If
     End Sub
 
     ''' <summary>
