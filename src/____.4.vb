@@ -176,7 +176,8 @@ Partial Public Class 绿色笔记
     '开始拖动节点事件
     Private Sub TreeView_Cata_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles TreeView_Cata.ItemDrag
         ' A move needs Ctrl. Without it the drag starts with no allowed effect, so nothing can be
-        ' dropped.
+        ' dropped. The dragged node becomes the selected one, which DragDrop moves.
+        TreeView_Cata.SelectedNode = e.Item
         If My.Computer.Keyboard.CtrlKeyDown Then
             TreeView_Cata.DoDragDrop(TreeView_Cata.SelectedNode, DragDropEffects.Move)
         Else
@@ -186,7 +187,8 @@ Partial Public Class 绿色笔记
     End Sub
     '光标进入内部拖动事件
     Private Sub TreeView_Cata_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView_Cata.DragEnter
-        If TreeView_Cata.Focused Then
+        ' A drag that carries a tree node is allowed; under Mono its label editor may hold the focus.
+        If e.Data.GetDataPresent(GetType(TreeNode)) Then
             e.Effect = DragDropEffects.Move
         Else
             Return

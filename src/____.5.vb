@@ -402,6 +402,7 @@ Partial Public Class 绿色笔记
                 ' 暂存
                 Dim DBTemp As String
                 DBTemp = AccessDB
+                Dim ConTemp As String = AccessConnectionString, PassTemp As String = AccessPassStr
                 '读取
                 AccessDB = Com_DB.Text
                 AccessConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
@@ -428,11 +429,13 @@ Partial Public Class 绿色笔记
                     myCon.Close()
                 Catch ex As Exception
                     '还原
+                    ' The database switched back to keeps its connection and password, and is not asked for again.
+                    RemoveHandler Com_DB.SelectedIndexChanged, AddressOf Com_DB_SelectedIndexChanged
                     Com_DB.Text = DBTemp
+                    AddHandler Com_DB.SelectedIndexChanged, AddressOf Com_DB_SelectedIndexChanged
                     AccessDB = DBTemp
-                    AccessConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
-                        My.Application.Info.DirectoryPath & "\" & AccessDB & _
-                        ".mdb;Persist Security Info=False"
+                    AccessConnectionString = ConTemp
+                    AccessPassStr = PassTemp
                     Exit Sub
                 End Try
             End If

@@ -46,9 +46,9 @@ Partial Public Class 绿色笔记
             NotifyIcon_Key.Visible = True '专门显示的托盘图标
             PictureNode.AllowDrop = True '允许将图片放入文本
 
-            ConBoder.SplitterDistance = GetSetting("MyNote", "PicNode", "Height", ConBoder.Height) '获取保存尺寸
             Me.Height = Val(GetSetting("MyNote", "FormSize", "Height", "600"))
             Me.Width = Val(GetSetting("MyNote", "FormSize", "Width", "800"))
+            ConBoder.SplitterDistance = GetSetting("MyNote", "PicNode", "Height", ConBoder.Height) '获取保存尺寸
             Me.Refresh()
 
             ' Selecting tab 2 first runs its SelectedIndexChanged branch, which collapses and
@@ -61,8 +61,9 @@ Partial Public Class 绿色笔记
             TreeView_Cata.Nodes(0).Expand()
 
             Dim FindNodeStr As String
-            FindNodeStr = GetSetting("MyNote", "TreeNode", "Selected", "")
-            If FindNodeStr <> "" Then FindNode(FindNodeStr) '获取保存节点
+            ' With no saved node the root is selected, as Windows' tree view does when it takes the focus.
+            FindNodeStr = GetSetting("MyNote", "TreeNode", "Selected", "烂笔头")
+            FindNode(FindNodeStr) '获取保存节点
 
             ConText.SelectionStart = GetSetting("MyNote", "TextMark", "LastText", "0")
             ' The stored string is converted to Boolean, so the default "0" gives False.
@@ -240,6 +241,8 @@ Partial Public Class 绿色笔记
             Extension = IO.Path.GetExtension(FileName).ToLower
             If Extension = ".rtf" Then
                 ConText.LoadFile(FileName)
+                ' Mono's RichTextBox raises no TextChanged for LoadFile, so the change is marked here.
+                ConText_TextChanged(ConText, EventArgs.Empty)
             Else
                 ' The empty check is required because InStr returns 1 for an empty search string,
                 ' so a file with no extension would otherwise be treated as an image.
@@ -415,7 +418,7 @@ Partial Public Class 绿色笔记
                     ' branch becomes a folder under the chosen path.
                     DirStr = PathStr & "\" & ChildNode.FullPath & ".rtf"
                     If Not Directory.Exists(IO.Path.GetDirectoryName(DirStr)) Then System.IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(DirStr))
-                    IO.File.WriteAllText(PathStr & "\" & CheckPath(ChildNode.FullPath) & ".rtf", Text1.Replace(vbLf, vbCrLf), System.Text.Encoding.Default)
+                    IO.File.WriteAllText(DirStr, Text1.Replace(vbLf, vbCrLf), System.Text.Encoding.Default)
                 End If
             Catch ex As Exception
                 MsgBox("导出失败：" & vbCrLf & ex.Message & vbCrLf & "可以尝试另存为")

@@ -325,8 +325,7 @@ Partial Public Class 绿色笔记
     End Sub
 
     Private Sub 时间ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 时间ToolStripMenuItem.Click
-        ' "hh" is the 12-hour clock with no AM/PM marker, so 14:05 is inserted as 02:05.
-        ConText.SelectedText = Format(Now, "hh:mm")
+        ConText.SelectedText = Format(Now, "HH:mm")
     End Sub
 
     Private Sub 日期ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 日期ToolStripMenuItem.Click
@@ -335,7 +334,7 @@ Partial Public Class 绿色笔记
     End Sub
 
     Private Sub 日期时间ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 日期时间ToolStripMenuItem.Click
-        ConText.SelectedText = Format(Now, "yy-MM-dd hh:mm")
+        ConText.SelectedText = Format(Now, "yy-MM-dd HH:mm")
     End Sub
 
     Private Sub 自定义图片ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自定义图片ToolStripMenuItem.Click
@@ -422,8 +421,8 @@ Partial Public Class 绿色笔记
         If e.KeyCode = Keys.Delete Then '删除标签树
             If MsgBox("确定删除？", MsgBoxStyle.OkCancel, "警告") = MsgBoxResult.Cancel Then Exit Sub
             Dim LinkStr As String
-            ' The first statement removes a single bookmark keyed by this name. The second removes
-            ' a whole group by date, "更早" or "历史".
+            ' The first statement removes a single bookmark keyed by this name. For a group node the
+            ' second removes the whole group by date, "更早" or "历史".
             LinkStr = TreeView_Mark.SelectedNode.Name
             Try '数据库删除行
                 Dim Sql As String
@@ -437,28 +436,33 @@ Partial Public Class 绿色笔记
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.OkOnly, sender.Text)
             End Try
-            Try '数据库删除行
-                Dim Sql As String
-                Select Case LinkStr
-                    Case "更早"
-                        Sql = "DELETE FROM 书签 WHERE DATEDIFF('d',日期,Date()) >= 3"
-                    Case "历史"
-                        Sql = "DELETE FROM 书签"
-                    Case Else
-                        Sql = "DELETE FROM 书签 WHERE 日期=#" & LinkStr & "#"
-                End Select
+            ' A bookmark (level 2) has no group to remove, so it is taken off the tree.
+            If TreeView_Mark.SelectedNode.Level = 2 Then
+                TreeView_Mark.SelectedNode.Remove()
+            Else
+                Try '数据库删除行
+                    Dim Sql As String
+                    Select Case LinkStr
+                        Case "更早"
+                            Sql = "DELETE FROM 书签 WHERE DATEDIFF('d',日期,Date()) >= 3"
+                        Case "历史"
+                            Sql = "DELETE FROM 书签"
+                        Case Else
+                            Sql = "DELETE FROM 书签 WHERE 日期=#" & LinkStr & "#"
+                    End Select
 
-                Dim myOleDbConnection As New OleDbConnection(AccessConnectionString)
-                myOleDbConnection.Open()
-                Dim myComm As New OleDbCommand(Sql, myOleDbConnection)
-                myComm.ExecuteNonQuery()
-                myOleDbConnection.Close()
-            Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.OkOnly, sender.Text)
-            End Try
-            ' Collapsing means the next expand reloads from the database, so removed entries
-            ' disappear.
-            TreeView_Mark.SelectedNode.Collapse()
+                    Dim myOleDbConnection As New OleDbConnection(AccessConnectionString)
+                    myOleDbConnection.Open()
+                    Dim myComm As New OleDbCommand(Sql, myOleDbConnection)
+                    myComm.ExecuteNonQuery()
+                    myOleDbConnection.Close()
+                Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.OkOnly, sender.Text)
+                End Try
+                ' Collapsing a group means the next expand reloads from the database, so removed
+                ' entries disappear.
+                TreeView_Mark.SelectedNode.Collapse()
+            End If
             ConText.Text = ""
         End If
     End Sub

@@ -50,14 +50,16 @@ Public Class 密码确认
                     ' password on an unprotected database.
                     If TextBox_NewPass.Visible = True Then
                         Try
-                            My.Forms.绿色笔记.AccessPassStr = ";jet oledb:database Password =" & TextBox_Pass.Text
-                            Dim TestAccess As OleDbConnection = New OleDbConnection(TestAccessConnectionString & My.Forms.绿色笔记.AccessPassStr)
+                            ' The typed old password is kept only after it opens the database.
+                            Dim TestAccess As OleDbConnection = New OleDbConnection(TestAccessConnectionString & ";jet oledb:database Password =" & TextBox_Pass.Text)
                             TestAccess.Open()
                             TestAccess.Dispose()
+                            My.Forms.绿色笔记.AccessPassStr = ";jet oledb:database Password =" & TextBox_Pass.Text
                             '由于有测试部分，这一部分不应该出现异常
                         Catch ex As Exception
                             MsgBox(ex.Message, , "登录")
                             Me.Close()
+                            Exit Sub
                         End Try
 
                         ' An empty new password becomes the keyword null, which leaves the

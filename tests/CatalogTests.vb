@@ -49,26 +49,51 @@ Public Class CatalogTests
     End Sub
 
     <Fact>
-    Sub CtrlDragMovesANodeButNotIntoItsOwnChild()
+    Sub CtrlDragMovesTheDraggedNodeButNotIntoItsOwnChild()
         Dim Main = Fresh()
         Dim A = Note(Main, Main.TreeView_Cata.Nodes(0), "a", "")
         Dim Inner = Note(Main, A, "inner", "")
         Dim B = Note(Main, Main.TreeView_Cata.Nodes(0), "b", "")
+        Dim C = Note(Main, Main.TreeView_Cata.Nodes(0), "c", "")
         UI(Sub()
                Main.TreeView_Cata.SelectedNode = Live(Main, A)
                Main.TreeView_Cata.SelectedNode.Expand()
-               Drop(Main, Live(Main, Inner))
+               Drag(Main, Live(Main, A), Live(Main, Inner))
                Assert.Equal("烂笔头", Query("Note", "SELECT 目录 FROM 记录 WHERE 编号=" & A.Name)(0))
-               Main.TreeView_Cata.SelectedNode = Live(Main, A)
-               Drop(Main, Live(Main, B))
+               Main.TreeView_Cata.SelectedNode = Live(Main, C)
+               Drag(Main, Live(Main, A), Live(Main, B))
+               Assert.Equal(B.Name, Query("Note", "SELECT 目录 FROM 记录 WHERE 编号=" & A.Name)(0))
+               Assert.Equal("烂笔头", Query("Note", "SELECT 目录 FROM 记录 WHERE 编号=" & C.Name)(0))
+               Dim Moved = Live(Main, A)
+               Moved.Expand()
+               Assert.Equal({"inner"}, Moved.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+               ' Under Mono a press on the selected node opens its label editor, which takes the focus.
+               Main.TreeView_Cata.SelectedNode = Live(Main, C)
+               Live(Main, C).BeginEdit()
+               Drag(Main, Live(Main, C), Live(Main, B))
            End Sub)
-        Assert.Equal(B.Name, Query("Note", "SELECT 目录 FROM 记录 WHERE 编号=" & A.Name)(0))
-        UI(Sub() Assert.Equal({"a"}, Main.TreeView_Cata.Nodes(0).Nodes.Find(B.Name, False)(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text)))
+        Assert.Equal(B.Name, Query("Note", "SELECT 目录 FROM 记录 WHERE 编号=" & C.Name)(0))
     End Sub
 
-    Private Sub Drop(ByVal Main As 绿色笔记.绿色笔记, ByVal Target As TreeNode)
+    ' The drag as the tree raises it, with Ctrl held: ItemDrag on the node, whose drag loop ends at
+    ' the button's release, DragEnter, then DragDrop onto the target.
+    Private Sub Drag(ByVal Main As 绿色笔记.绿色笔记, ByVal Node As TreeNode, ByVal Target As TreeNode)
+        Const Hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        Dim Forms = GetType(Control).Assembly
+        Dim Keyboard = Forms.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", Hidden).GetValue(Nothing)
+        Dim KeyState As Byte() = Keyboard.GetType().GetField("key_state_table", Hidden).GetValue(Keyboard)
+        Dim MsgType = Forms.GetType("System.Windows.Forms.Msg")
+        Forms.GetType("System.Windows.Forms.XplatUI").GetMethod("PostMessage", Hidden, Nothing, {GetType(IntPtr), MsgType, GetType(IntPtr), GetType(IntPtr)}, Nothing) _
+            .Invoke(Nothing, {Main.TreeView_Cata.Handle, [Enum].ToObject(MsgType, &H202), IntPtr.Zero, IntPtr.Zero})
+        KeyState(17) = &H80
+        Raise(Main.TreeView_Cata, "OnItemDrag", New ItemDragEventArgs(MouseButtons.Left, Node))
+        KeyState(17) = 0
         Dim At As Point = Main.TreeView_Cata.PointToScreen(New Point(Target.Bounds.X + 2, Target.Bounds.Y + 2))
-        Raise(Main.TreeView_Cata, "OnDragDrop", New DragEventArgs(New DataObject(Main.TreeView_Cata.SelectedNode), 8, At.X, At.Y, DragDropEffects.Move, DragDropEffects.Move))
+        Dim Data As New DataObject(Node)
+        Dim Enter As New DragEventArgs(Data, 8, At.X, At.Y, DragDropEffects.Move, DragDropEffects.None)
+        Raise(Main.TreeView_Cata, "OnDragEnter", Enter)
+        Assert.Equal(DragDropEffects.Move, Enter.Effect)
+        Raise(Main.TreeView_Cata, "OnDragDrop", New DragEventArgs(Data, 8, At.X, At.Y, DragDropEffects.Move, Enter.Effect))
     End Sub
 
     <Fact>

@@ -37,6 +37,9 @@ Public Class DatabaseTests
                            Type("abc", "xyz")(Window)
                        End Sub)
         Assert.Equal({"修改密码", "密码修改成功！"}, Seen)
+        ' A wrong old password is refused once and leaves the right one in use.
+        Seen = Dialogs(Sub() Main.修改密码XToolStripMenuItem.PerformClick(), Type("zzz", "new"))
+        Assert.Equal({"修改密码", "Not a valid password."}, Seen)
         Seen = Dialogs(Sub() Main.清除密码QToolStripMenuItem.PerformClick(), Type("xyz"))
         Assert.Equal({"清除密码", "密码已经清除，当前密码为空"}, Seen)
         UI(Sub()
@@ -63,6 +66,25 @@ Public Class DatabaseTests
                IO.File.Delete(IO.Path.Combine(Folder, "Other.mdb"))
                Main.GetAllDB()
            End Sub)
+    End Sub
+
+    <Fact>
+    Sub CancellingAProtectedDatabaseKeepsTheProtectedOneOpen()
+        Dim Main = Fresh()
+        NewDatabase("Locked")
+        UI(Sub() Main.GetAllDB())
+        Dialogs(Sub() Main.修改密码XToolStripMenuItem.PerformClick(), Type("abc"))
+        Dim Seen = Dialogs(Sub()
+                               Main.Com_DB.SelectedItem = "Locked"
+                               Main.修改密码XToolStripMenuItem.PerformClick()
+                               Main.Com_DB.SelectedItem = "Note"
+                               Main.Com_DB.SelectedItem = "Locked"
+                           End Sub, Type("lock"), Reply(DialogResult.OK), Type("abc"), Sub(Window) CType(Window, 绿色笔记.密码确认).Button_Cancel.PerformClick())
+        Assert.Equal({"修改密码", "密码创建成功！", "Note", "Locked"}, Seen)
+        UI(Sub() Assert.Equal("Note", Main.AccessDB))
+        Note(Main, Main.TreeView_Cata.Nodes(0), "still readable", "")
+        Assert.Single(Query("Note", "SELECT * FROM 记录"))
+        IO.File.Delete(IO.Path.Combine(Folder, "Locked.mdb"))
     End Sub
 
     <Fact>

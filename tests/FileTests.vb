@@ -16,27 +16,31 @@ Public Class FileTests
     <Fact>
     Sub BatchImportMakesChildrenOfTextAndRtfFilesAndBatchExportWritesThemBack()
         Dim Main = Fresh()
-        Dim Parent = Note(Main, Main.TreeView_Cata.Nodes(0), "parent", "")
+        Dim Parent = Note(Main, Main.TreeView_Cata.Nodes(0), "甲", "")
         Dim Source = TempFolder()
         IO.Directory.CreateDirectory(Source)
-        IO.File.WriteAllText(IO.Path.Combine(Source, "plain.txt"), "plain text")
+        IO.File.WriteAllText(IO.Path.Combine(Source, "子一.txt"), "plain text")
         UI(Sub()
                Main.ConText.Text = "rich text"
-               Main.ConText.SaveFile(IO.Path.Combine(Source, "rich.rtf"))
+               Main.ConText.SaveFile(IO.Path.Combine(Source, "子二.rtf"))
            End Sub)
         IO.File.WriteAllText(IO.Path.Combine(Source, "other.log"), "skipped")
         Dim Target = TempFolder()
         UI(Sub() PickFolder(Main, Source))
         Dialogs(Sub() Main.批量导入ToolStripMenuItem.PerformClick())
+        UI(Sub() Assert.Equal({"子一", "子二"}, Live(Main, Parent).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t)))
+        Note(Main, Live(Main, Parent).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "子一"), "孙", "grandchild")
         UI(Sub()
-               Assert.Equal({"plain", "rich"}, Live(Main, Parent).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t))
                Main.TreeView_Cata.SelectedNode = Live(Main, Parent)
                PickFolder(Main, Target)
            End Sub)
         Dialogs(Sub() Main.导出EToolStripMenuItem.PerformClick())
-        Dim Written = IO.Directory.GetFiles(Target).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f)
-        Assert.Equal({"烂笔头parentplain.rtf", "烂笔头parentrich.rtf"}, Written)
-        Assert.Contains("rich text", IO.File.ReadAllText(IO.Path.Combine(Target, "烂笔头parentrich.rtf")))
+        ' Each branch is a folder, with each note's file in it.
+        Dim Written = IO.Directory.GetFiles(Target, "*", IO.SearchOption.AllDirectories).Select(Function(f) f.Substring(Target.Length + 1)).OrderBy(Function(f) f, StringComparer.Ordinal)
+        Assert.Equal({"烂笔头/甲/子一.rtf", "烂笔头/甲/子一/孙.rtf", "烂笔头/甲/子二.rtf"}, Written)
+        Assert.Contains("plain text", IO.File.ReadAllText(IO.Path.Combine(Target, "烂笔头/甲/子一.rtf")))
+        Assert.Contains("rich text", IO.File.ReadAllText(IO.Path.Combine(Target, "烂笔头/甲/子二.rtf")))
+        Assert.Contains("grandchild", IO.File.ReadAllText(IO.Path.Combine(Target, "烂笔头/甲/子一/孙.rtf")))
     End Sub
 
     <Fact>

@@ -25,16 +25,26 @@ Public Class NoteTests
     <Fact>
     Sub OpenFileLoadsRtfReplacesWithTextAndSaveFileWritesBoth()
         Dim Main = Fresh()
-        Note(Main, Main.TreeView_Cata.Nodes(0), "a", "")
+        Dim A = Note(Main, Main.TreeView_Cata.Nodes(0), "a", "")
+        Dim B = Note(Main, Main.TreeView_Cata.Nodes(0), "b", "")
         Dim Dir = IO.Path.Combine(IO.Path.GetTempPath(), "notefiles")
         IO.Directory.CreateDirectory(Dir)
         UI(Sub()
+               Main.TreeView_Cata.SelectedNode = Live(Main, A)
                Main.ConText.Text = "line one" & vbLf & "line two"
+               Main.ConText.Select(0, 4)
+               Main.ConText.SelectionFont = New Font(Main.ConText.Font, FontStyle.Bold)
                Main.SaveFile(Dir & "\a.txt")
                Main.SaveFile(Dir & "\a.rtf")
-               Main.ConText.Text = ""
+               Main.还原修改ToolStripButton.PerformClick()
+               ' An opened .rtf is saved like a typed change and is there on coming back.
                Main.OpenFile(Dir & "\a.rtf")
+               Main.保存SToolStripButton.PerformClick()
+               Main.TreeView_Cata.SelectedNode = Live(Main, B)
+               Main.TreeView_Cata.SelectedNode = Live(Main, A)
                Assert.Equal("line one" & vbLf & "line two", Main.ConText.Text.TrimEnd())
+               Main.ConText.Select(0, 4)
+               Assert.Equal(FontStyle.Bold, Main.ConText.SelectionFont.Style)
                Main.OpenFile(Dir & "\a.txt")
                Assert.Equal("line one" & vbCrLf & "line two", Main.ConText.Text.Replace(vbCr & vbCr, vbCr))
            End Sub)
@@ -159,13 +169,19 @@ Public Class NoteTests
         Note(Main, Main.TreeView_Cata.Nodes(0), "a", "")
         UI(Sub()
                Main.ConText.Text = ""
+               Dim Before = Now
                Main.时间ToolStripMenuItem.PerformClick()
                Main.ConText.SelectedText = " "
                Main.日期ToolStripMenuItem.PerformClick()
                Main.ConText.SelectedText = " "
                Main.日期时间ToolStripMenuItem.PerformClick()
-               Assert.Matches("^\d\d:\d\d \d\d-\d\d-\d\d \d\d-\d\d-\d\d \d\d:\d\d$", Main.ConText.Text)
-               Assert.Contains(Format(Now, "yy-MM-dd"), Main.ConText.Text)
+               Dim Times = {Before, Now}.Select(Function(t) Format(t, "HH:mm")).ToList()
+               Dim Inserted = Main.ConText.Text.Split(" "c)
+               Assert.Equal(4, Inserted.Length)
+               Assert.Contains(Inserted(0), Times)
+               Assert.Equal(Format(Now, "yy-MM-dd"), Inserted(1))
+               Assert.Equal(Inserted(1), Inserted(2))
+               Assert.Contains(Inserted(3), Times)
            End Sub)
     End Sub
 End Class

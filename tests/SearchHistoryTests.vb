@@ -63,11 +63,11 @@ Public Class SearchHistoryTests
                                Days(3).Expand()
                                Main.TreeView_Mark.SelectedNode = Days(3).Nodes(0)
                                Raise(Main.TreeView_Mark, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+                               Assert.Equal(0, Days(3).Nodes.Count)
                                Main.TreeView_Mark.SelectedNode = Days(1)
                                Raise(Main.TreeView_Mark, "OnKeyDown", New KeyEventArgs(Keys.Delete))
                            End Sub)
-        ' Both deletes run on every key; Jet refuses a bookmark's key as a date.
-        Assert.Equal({"确定删除？", "Syntax error in date in query expression '#" & Old.Name & "#'.", "确定删除？"}, Seen)
+        Assert.Equal({"确定删除？", "确定删除？"}, Seen)
         Assert.Equal({"visited"}, Query("Note", "SELECT 名称 FROM 书签").Cast(Of String))
     End Sub
 End Class
