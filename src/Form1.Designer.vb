@@ -952,7 +952,7 @@ Partial Class 绿色笔记
         '
         Me.新建NToolStripMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.新建NToolStripMenuItem.Name = "新建NToolStripMenuItem"
-        Me.新建NToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
+        Me.新建NToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
         Me.新建NToolStripMenuItem.ShowShortcutKeys = False
         Me.新建NToolStripMenuItem.Size = New System.Drawing.Size(139, 22)
         Me.新建NToolStripMenuItem.Text = "新建(&N)"

@@ -17,7 +17,7 @@ Module ModuleRecycleBin
         Public hNameMappings As IntPtr
         Public lpszProgressTitle As String
     End Class
-    <DllImportAttribute("shell32.dll", CharSet:=CharSet.Unicode, ExactSpelling:=True, SetLastError:=True)> _
+    <DllImportAttribute("shell32.dll", CharSet:=CharSet.Unicode, SetLastError:=True)> _
     Public Function SHFileOperation(<[In](), Out()> ByVal sfo As SHFILEOPSTRUCT) As Integer
     End Function '删除文件到回收站函数
     Public Function DeleteToRecycleBin(ByVal path As String) As Integer

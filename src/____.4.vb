@@ -30,20 +30,20 @@ Partial Public Class 绿色笔记
     Public Sub AddNode(ByVal Dir As String, ByVal Node As String, ByVal Text As String, _
                         ByVal Pic As Integer, ByVal SPic As Integer)
         Try
-            Dim MyCnn As New OleDbConnection(AccessConnectionString)
-            MyCnn.Open()
-            ' OleDb binds "?" markers by position, so the parameters must be added in the column
-            ' order listed.
-            Dim SqlCmd As String = "INSERT INTO 记录(目录,节点,文本,图标,标记) VALUES(?,?,?,?,?)"
-            Dim MyCmd As New OleDbCommand(SqlCmd, MyCnn)
-            MyCmd.Parameters.AddWithValue("?", If(Dir, ""))
-            MyCmd.Parameters.AddWithValue("?", If(Node, ""))
-            MyCmd.Parameters.Add(New OleDbParameter())
-            MyCmd.Parameters(2).Value = Text
-            MyCmd.Parameters.AddWithValue("?", Pic)
-            MyCmd.Parameters.AddWithValue("?", SPic)
-            MyCmd.ExecuteNonQuery()
-            MyCnn.Close()
+            Using MyCnn As New OleDbConnection(AccessConnectionString)
+                MyCnn.Open()
+                ' OleDb binds "?" markers by position, so the parameters must be added in the column
+                ' order listed.
+                Dim SqlCmd As String = "INSERT INTO 记录(目录,节点,文本,图标,标记) VALUES(?,?,?,?,?)"
+                Dim MyCmd As New OleDbCommand(SqlCmd, MyCnn)
+                MyCmd.Parameters.AddWithValue("?", If(Dir, ""))
+                MyCmd.Parameters.AddWithValue("?", If(Node, ""))
+                MyCmd.Parameters.Add(New OleDbParameter())
+                MyCmd.Parameters(2).Value = Text
+                MyCmd.Parameters.AddWithValue("?", Pic)
+                MyCmd.Parameters.AddWithValue("?", SPic)
+                MyCmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, , "保存")
         End Try

@@ -181,6 +181,7 @@ Partial Public Class 绿色笔记
             Dim daAcc As OleDbDataAdapter = New OleDbDataAdapter(ConString, ConnectionAcc)
             Dim ds As DataSet = New DataSet
             daAcc.Fill(ds)
+            ConnectionAcc.Close()
             Dim TreeNode As TreeNode
             ' With no rows the loop is skipped, and the count below reports 0.
             If ds.Tables(0).Rows.Count = 0 Then
@@ -209,7 +210,6 @@ Partial Public Class 绿色笔记
                     TreeView_Seach.Nodes(0).Expand()
                 End If
             Next
-            ConnectionAcc.Close()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox(ex.Message, , sender.Text)
@@ -232,7 +232,7 @@ Partial Public Class 绿色笔记
             Dim request As WebClient
             request = New WebClient
             request.Headers.Add("Content-Type", "application/x-www-form-urlencoded")
-            request.Headers.Add("UserAgent", "Mozilla/5.0(iPad; U; CPU iPhone OS 3_2 like Mac OS X; en-us) AppleWebKit/531.21.10 (KHTML, like Gecko) Version/4.0.4 Mobile/7B314 Safari/531.21.10)")
+            request.Headers.Add("User-Agent", "Mozilla/5.0(iPad; U; CPU iPhone OS 3_2 like Mac OS X; en-us) AppleWebKit/531.21.10 (KHTML, like Gecko) Version/4.0.4 Mobile/7B314 Safari/531.21.10)")
             request.Encoding = Encoding.UTF8
             Dim UploadData As String
             UploadData = request.UploadString(SourceUrlStr, "POST", _
@@ -329,6 +329,7 @@ Partial Public Class 绿色笔记
             sr = New StreamReader(myResponse.GetResponseStream(), System.Text.Encoding.Default)
             Dim MainCon As String
             MainCon = sr.ReadToEnd()
+            myResponse.Close()
             If MainCon <> "" Then
                 Dim TitleRegex As New Regex(C_REGULAR_Link, RegexOptions.IgnoreCase) ' RegexOptions.IgnoreCase为不区分大小写
                 Dim Titlematche As MatchCollection = TitleRegex.Matches(MainCon)
@@ -620,7 +621,7 @@ Partial Public Class 绿色笔记
             'Ignore current process. 
             If _process.Id <> currentProcess.Id Then
                 'Make sure that the process is running from the exe file. 
-                If System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\") = currentProcess.MainModule.FileName Then '泛指路径
+                If System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\") = _process.MainModule.FileName Then '泛指路径
                     Return True
                 End If
             End If

@@ -149,15 +149,17 @@ Partial Public Class 绿色笔记
                 SaveStr = "UPDATE 记录 SET 自动缩放=False WHERE 编号=?"
             End If
             SaveCon = New OleDbConnection(AccessConnectionString)
-            SaveCon.Open()
-            AccessCmd = New OleDbCommand(SaveStr, SaveCon)
-            ' Node names hold the record number; a non-numeric name makes CDbl throw, and the
-            ' Catch reports it.
-            AccessCmd.Parameters.Add("?", OleDbType.Double).Value = CDbl(TreeView_Cata.SelectedNode.Name)
-            AccessCmd.ExecuteNonQuery()
-            SaveCon.Close()
+            Using SaveCon
+                SaveCon.Open()
+                AccessCmd = New OleDbCommand(SaveStr, SaveCon)
+                ' Node names hold the record number; a non-numeric name makes CDbl throw, and the
+                ' Catch reports it.
+                AccessCmd.Parameters.Add("?", OleDbType.Double).Value = CDbl(TreeView_Cata.SelectedNode.Name)
+                AccessCmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
-            MsgBox(ex.Message, , sender.Text)
+            ' The auto-save timer is a sender with no Text, so the title is fixed.
+            MsgBox(ex.Message, , "保存")
         End Try
         Try '保存文本内容
             ' A disabled button means no edits since the last save or load, so the RTF is not
@@ -168,16 +170,19 @@ Partial Public Class 绿色笔记
 
             Dim SaveCon As OleDbConnection
             SaveCon = New OleDbConnection(AccessConnectionString)
-            SaveCon.Open()
-            SaveStr = "UPDATE 记录 SET 文本=? WHERE 编号=?"
-            Dim AccessCmd As New OleDbCommand(SaveStr, SaveCon)
-            AccessCmd.Parameters.Add(New OleDbParameter)
-            AccessCmd.Parameters(0).Value = Text1
-            AccessCmd.Parameters.Add("?", OleDbType.Double).Value = CDbl(TreeView_Cata.SelectedNode.Name)
-            AccessCmd.ExecuteNonQuery()
-            SaveCon.Close()
+            Using SaveCon
+                SaveCon.Open()
+                SaveStr = "UPDATE 记录 SET 文本=? WHERE 编号=?"
+                Dim AccessCmd As New OleDbCommand(SaveStr, SaveCon)
+                AccessCmd.Parameters.Add(New OleDbParameter)
+                AccessCmd.Parameters(0).Value = Text1
+                AccessCmd.Parameters.Add("?", OleDbType.Double).Value = CDbl(TreeView_Cata.SelectedNode.Name)
+                AccessCmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
+            ' The note stays unsaved: the status and the save button are left as they are.
             MsgBox(ex.Message, , "保存")
+            Exit Sub
         End Try
         总字数ToolStripStatusLabel.Text = "已保存！"
         保存SToolStripButton.Enabled = False
@@ -254,6 +259,7 @@ Partial Public Class 绿色笔记
                         Clipboard.SetDataObject(TempImage)
                         Dim Format As DataFormats.Format = DataFormats.GetFormat(DataFormats.Bitmap)
                         ConText.Paste(Format)
+                        TempImage.Dispose()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
                     End Try
@@ -408,7 +414,8 @@ Partial Public Class 绿色笔记
                 ConAccess.Close()
                 Dim ObjDs As New DataSet
                 AccessAdp.Fill(ObjDs)
-                If ObjDs.Tables(0).Rows.Count = 0 Then Exit Sub
+                ' A child with no record writes no file; its siblings are still exported.
+                If ObjDs.Tables(0).Rows.Count = 0 Then Exit Try
                 Dim Text1 As String
                 Text1 = ObjDs.Tables(0).Rows(0).Item("文本").ToString
                 ' Records with blank text produce no file, but their children are still visited.
@@ -469,7 +476,7 @@ Partial Public Class 绿色笔记
             Dim ObjDs As New DataSet
             AccessAdp.Fill(ObjDs)
             AccessCon.Close()
-            If ObjDs.Tables(0).Rows.Count = 0 Then Exit Sub
+            If ObjDs.Tables(0).Rows.Count = 0 Then 内容ToolStripProgressBar.Visible = False : 占位符ToolStripStatusLabel.Visible = True : Exit Sub
             Me.Refresh()
             For index As Integer = 0 To ObjDs.Tables(0).Rows.Count - 1 Step 1
                 ' The guard keeps Value within Maximum when the database returns more rows than
@@ -483,6 +490,7 @@ Partial Public Class 绿色笔记
                 ' is dropped too; each child is appended as a blank line, its 节点 value and then
                 ' its text.
                 ConText.Text = ConText.Text & vbCrLf & ObjDs.Tables(0).Rows(index).Item("节点") & vbCrLf & TempRichText.Text
+                TempRichText.Dispose()
             Next
             内容ToolStripProgressBar.Value = 0
             内容ToolStripProgressBar.Visible = False

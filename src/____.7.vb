@@ -160,22 +160,22 @@ Partial Public Class 绿色笔记
             ' With 4 files Maximum is 3, and Value steps 0, 1, 2, 3.
             If i <= 内容ToolStripProgressBar.Maximum Then 内容ToolStripProgressBar.Value = i
             Try
-                Dim OleDbConnection1 As New OleDbConnection(AccessConnectionString)
-                OleDbConnection1.Open()
-                Dim Source As String = FileName(i)
-                Dim b() As Byte
+                Using OleDbConnection1 As New OleDbConnection(AccessConnectionString)
+                    OleDbConnection1.Open()
+                    Dim Source As String = FileName(i)
+                    Dim b() As Byte
 
-                b = My.Computer.FileSystem.ReadAllBytes(Source)
+                    b = My.Computer.FileSystem.ReadAllBytes(Source)
 
-                Dim comm As String = "INSERT INTO 图库(节点,图片) VALUES(?,?)"
-                Dim cmdOleDb As New OleDbCommand(comm, OleDbConnection1)
-                cmdOleDb.Parameters.AddWithValue("?", NodeID)
-                ' OleDb binds parameters by position, so node must be added first and picture
-                ' second, matching the order of the ? marks.
-                cmdOleDb.Parameters.Add(New OleDbParameter)
-                cmdOleDb.Parameters(1).Value = b
-                cmdOleDb.ExecuteNonQuery()
-                OleDbConnection1.Close()
+                    Dim comm As String = "INSERT INTO 图库(节点,图片) VALUES(?,?)"
+                    Dim cmdOleDb As New OleDbCommand(comm, OleDbConnection1)
+                    cmdOleDb.Parameters.AddWithValue("?", NodeID)
+                    ' OleDb binds parameters by position, so node must be added first and picture
+                    ' second, matching the order of the ? marks.
+                    cmdOleDb.Parameters.Add(New OleDbParameter)
+                    cmdOleDb.Parameters(1).Value = b
+                    cmdOleDb.ExecuteNonQuery()
+                End Using
             Catch ex As Exception
                 MsgBox(ex.Message, , "AddPic")
             End Try
@@ -257,6 +257,7 @@ Partial Public Class 绿色笔记
                 myAccessDataAdapter.SelectCommand.Parameters.AddWithValue("?", NodeID)
                 Dim DS As DataSet = New DataSet()
                 myAccessDataAdapter.Fill(DS)
+                OleDbConnection1.Close()
                 If DS.Tables(0).Rows.Count = 0 Then Exit Sub
                 PicIndex = PicIndex + 1
                 ' With 3 pictures, index 2 becomes 3 and wraps to 0.
@@ -267,7 +268,6 @@ Partial Public Class 绿色笔记
                 ' GDI+ needs the stream to stay open while the image is in use, so the
                 ' MemoryStream is not disposed here.
                 PictureNode.Image = Image.FromStream(New MemoryStream(CType(bin, Byte()), True), True)
-                OleDbConnection1.Close()
             Catch ex As Exception
                 MsgBox(ex.Message, , sender.Text)
             End Try
@@ -280,6 +280,7 @@ Partial Public Class 绿色笔记
                 myAccessDataAdapter.SelectCommand.Parameters.AddWithValue("?", NodeID)
                 Dim DS As DataSet = New DataSet()
                 myAccessDataAdapter.Fill(DS)
+                OleDbConnection1.Close()
                 If DS.Tables(0).Rows.Count = 0 Then Exit Sub
 
                 '获取下一张
@@ -292,7 +293,6 @@ Partial Public Class 绿色笔记
 
                 bin = DS.Tables(0).Rows(PicIndex).Item("图片")
                 PictureNode.Image = Image.FromStream(New MemoryStream(CType(bin, Byte()), True), True)
-                OleDbConnection1.Close()
             Catch ex As Exception
                 MsgBox(ex.Message, , sender.Text)
             End Try
@@ -409,7 +409,7 @@ Partial Public Class 绿色笔记
                     总字数ToolStripStatusLabel.Visible = False
                     内容ToolStripProgressBar.Visible = True
                     Me.Refresh()
-                    If DS.Tables(0).Rows.Count = 0 Then Exit Sub
+                    If DS.Tables(0).Rows.Count = 0 Then 总字数ToolStripStatusLabel.Visible = True : 内容ToolStripProgressBar.Visible = False : Exit Sub
                     内容ToolStripProgressBar.Maximum = DS.Tables(0).Rows.Count - 1
                     For i As Integer = 0 To DS.Tables(0).Rows.Count - 1
                         If i <= 内容ToolStripProgressBar.Maximum Then 内容ToolStripProgressBar.Value = i
@@ -419,6 +419,7 @@ Partial Public Class 绿色笔记
                         ' Trip0.jpg and Trip1.jpg. The .jpg suffix does not change the format
                         ' written. Image.Save takes its path as it is, so it is joined with Path.Combine.
                         t.Save(Path.Combine(SavePath, CheckPath(TreeView_Cata.SelectedNode.Text) & i & ".jpg"))
+                        t.Dispose()
                     Next
                     内容ToolStripProgressBar.Value = 0
                     总字数ToolStripStatusLabel.Visible = True
@@ -455,13 +456,14 @@ Partial Public Class 绿色笔记
                     总字数ToolStripStatusLabel.Visible = False
                     内容ToolStripProgressBar.Visible = True
                     Me.Refresh()
-                    If DS.Tables(0).Rows.Count = 0 Then Exit Sub
+                    If DS.Tables(0).Rows.Count = 0 Then 总字数ToolStripStatusLabel.Visible = True : 内容ToolStripProgressBar.Visible = False : Exit Sub
                     内容ToolStripProgressBar.Maximum = DS.Tables(0).Rows.Count - 1
                     For i As Integer = 0 To DS.Tables(0).Rows.Count - 1
                         If i <= 内容ToolStripProgressBar.Maximum Then 内容ToolStripProgressBar.Value = i
                         Dim bin As Object = DS.Tables(0).Rows(i).Item("图片")
                         Dim t As Image = Image.FromStream(New MemoryStream(CType(bin, Byte()), True), True)
                         t.Save(Path.Combine(SavePath, CheckPath(TreeView_Cata.SelectedNode.Text) & i & ".jpg"))
+                        t.Dispose()
                     Next
                     内容ToolStripProgressBar.Value = 0
                     总字数ToolStripStatusLabel.Visible = True

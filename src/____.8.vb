@@ -17,10 +17,11 @@ Partial Public Class 绿色笔记
             ' Removes only the picture currently shown, identified by PicID.
             Sql = "DELETE FROM 图库 WHERE 编号=" & PicID
             myOleDbConnection = New OleDbConnection(AccessConnectionString)
-            myOleDbConnection.Open()
-            myComm = New OleDbCommand(Sql, myOleDbConnection)
-            myComm.ExecuteNonQuery()
-            myOleDbConnection.Close()
+            Using myOleDbConnection
+                myOleDbConnection.Open()
+                myComm = New OleDbCommand(Sql, myOleDbConnection)
+                myComm.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, sender.Text)
         End Try
@@ -28,15 +29,16 @@ Partial Public Class 绿色笔记
             ' Runs after the delete above, so an empty result means the node has no pictures left.
             Sql = "SELECT * FROM 图库 WHERE 节点=?"
             myOleDbConnection = New OleDbConnection(AccessConnectionString)
-            myOleDbConnection.Open()
-            Dim mySDA As New OleDbDataAdapter(Sql, myOleDbConnection)
-            mySDA.SelectCommand.Parameters.AddWithValue("?", TreeView_Cata.SelectedNode.Name)
-            Dim myDs As New DataSet
-            mySDA.Fill(myDs)
-            If myDs.Tables(0).Rows.Count = 0 Then
-                DelPic(TreeView_Cata.SelectedNode.Name)
-            End If
-            myOleDbConnection.Close()
+            Using myOleDbConnection
+                myOleDbConnection.Open()
+                Dim mySDA As New OleDbDataAdapter(Sql, myOleDbConnection)
+                mySDA.SelectCommand.Parameters.AddWithValue("?", TreeView_Cata.SelectedNode.Name)
+                Dim myDs As New DataSet
+                mySDA.Fill(myDs)
+                If myDs.Tables(0).Rows.Count = 0 Then
+                    DelPic(TreeView_Cata.SelectedNode.Name)
+                End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, sender.Text)
         End Try
@@ -171,9 +173,12 @@ Partial Public Class 绿色笔记
     End Sub
     '关闭数据库
     Public Sub CloseDB()
-        ' Returns only once the lock file is gone. Each pass opens and disposes a connection and
-        ' then releases the OLE DB pool, so pooled handles to the file are dropped.
-        Do While File.Exists(My.Application.Info.DirectoryPath & "\Note.ldb") = True
+        ' Returns once the open database's lock file is gone, or after ten passes or an error when
+        ' another program keeps it. Each pass opens and disposes a connection and then releases
+        ' the OLE DB pool, so pooled handles to the file are dropped.
+        Dim Passes As Integer = 0
+        Do While File.Exists(My.Application.Info.DirectoryPath & "\" & AccessDB & ".ldb") = True And Passes < 10
+            Passes += 1
             Try
                 Dim myAccess As New OleDbConnection(AccessConnectionString)
                 myAccess.Open()
@@ -181,6 +186,7 @@ Partial Public Class 绿色笔记
                 OleDb.OleDbConnection.ReleaseObjectPool()
             Catch ex As Exception
                 MsgBox(ex.Message)
+                Exit Do
             End Try
         Loop
     End Sub
@@ -296,24 +302,25 @@ Partial Public Class 绿色笔记
 
     Private Sub 加粗字体ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 加粗字体ToolStripMenuItem.Click
         ' The new font carries only this style, so making text bold also removes italic or
-        ' underline. Bold plus italic has its own entry.
-        ConText.SelectionFont = New Font(ConText.SelectionFont.Name, ConText.SelectionFont.Size, FontStyle.Bold)
+        ' underline. Bold plus italic has its own entry. A selection of several fonts has no
+        ' SelectionFont and takes the box's font.
+        ConText.SelectionFont = New Font(If(ConText.SelectionFont, ConText.Font), FontStyle.Bold)
     End Sub
 
     Private Sub 斜体字体ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 斜体字体ToolStripMenuItem.Click
-        ConText.SelectionFont = New Font(ConText.SelectionFont.Name, ConText.SelectionFont.Size, FontStyle.Italic)
+        ConText.SelectionFont = New Font(If(ConText.SelectionFont, ConText.Font), FontStyle.Italic)
     End Sub
 
     Private Sub 加粗倾斜ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 加粗倾斜ToolStripMenuItem.Click
-        ConText.SelectionFont = New Font(ConText.SelectionFont.Name, ConText.SelectionFont.Size, FontStyle.Bold Or FontStyle.Italic)
+        ConText.SelectionFont = New Font(If(ConText.SelectionFont, ConText.Font), FontStyle.Bold Or FontStyle.Italic)
     End Sub
 
     Private Sub 加下划线ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 加下划线ToolStripMenuItem.Click
-        ConText.SelectionFont = New Font(ConText.SelectionFont.Name, ConText.SelectionFont.Size, FontStyle.Underline)
+        ConText.SelectionFont = New Font(If(ConText.SelectionFont, ConText.Font), FontStyle.Underline)
     End Sub
 
     Private Sub 加删除线ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 加删除线ToolStripMenuItem.Click
-        ConText.SelectionFont = New Font(ConText.SelectionFont.Name, ConText.SelectionFont.Size, FontStyle.Strikeout)
+        ConText.SelectionFont = New Font(If(ConText.SelectionFont, ConText.Font), FontStyle.Strikeout)
     End Sub
 
     Private Sub 恢复默认ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 恢复默认ToolStripMenuItem.Click
@@ -399,6 +406,7 @@ Partial Public Class 绿色笔记
                 Dim mySDA As New OleDbDataAdapter(Sql, myAccess)
                 Dim myDs As New DataSet
                 mySDA.Fill(myDs)
+                myAccess.Close()
                 If myDs.Tables(0).Rows.Count = 0 Then Exit Sub
                 For l As Integer = 0 To myDs.Tables(0).Rows.Count - 1
                     Dim LinkNode As New TreeNode  '添加节点
@@ -410,7 +418,6 @@ Partial Public Class 绿色笔记
                     LinkNode.SelectedImageIndex = myDs.Tables(0).Rows(l).Item("标记")
                     e.Node.Nodes.Add(LinkNode)
                 Next
-                myAccess.Close()
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.OkOnly, sender.Text)
             End Try
@@ -509,7 +516,7 @@ Partial Public Class 绿色笔记
         If ImageIndex = 0 Then
             Try '获取ID号
                 Dim Sql As String
-                Sql = "SELECT * FROM 书签 "
+                Sql = "SELECT * FROM 书签 ORDER BY 编号"
                 Dim myOleDbConnection As New OleDbConnection(AccessConnectionString)
                 myOleDbConnection.Open()
                 Dim mySDA As New OleDbDataAdapter(Sql, myOleDbConnection)
@@ -517,8 +524,8 @@ Partial Public Class 绿色笔记
                 mySDA.Fill(myDs)
                 myOleDbConnection.Close()
                 If myDs.Tables(0).Rows.Count = 0 Then Exit Sub
-                ' Takes 编号 from the last row of an unordered SELECT of the whole table as the id
-                ' of the row just inserted.
+                ' Takes the highest 编号, from the last row of the whole table in 编号 order, as the
+                ' id of the row just inserted.
                 IDNum = myDs.Tables(0).Rows(myDs.Tables(0).Rows.Count - 1).Item("编号")
             Catch ex As Exception
                 Status_Tree.Text = "记忆记录历史失败！(CODE:GETID)"

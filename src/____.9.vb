@@ -161,7 +161,7 @@ Partial Public Class 绿色笔记
         Try
             client = New Net.WebClient
             client.Headers.Add("Content-Type", "application/x-www-form-urlencoded")
-            client.Headers.Add("UserAgent", "Mozilla/5.0(iPad; U; CPU iPhone OS 3_2 like Mac OS X; en-us) AppleWebKit/531.21.10 (KHTML, like Gecko) Version/4.0.4 Mobile/7B314 Safari/531.21.10)") '伪装浏览器
+            client.Headers.Add("User-Agent", "Mozilla/5.0(iPad; U; CPU iPhone OS 3_2 like Mac OS X; en-us) AppleWebKit/531.21.10 (KHTML, like Gecko) Version/4.0.4 Mobile/7B314 Safari/531.21.10)") '伪装浏览器
             client.Encoding = System.Text.Encoding.UTF8
             ' RichTextBox lines end in LF alone, so they become CRLF before encoding, e.g. "a\nb"
             ' is sent as "a%0d%0ab". Straight apostrophes become ‘. With no selected category node

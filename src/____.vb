@@ -84,11 +84,12 @@ Public Class 密码确认
                             Str = "ALTER DATABASE PASSWORD " & AccessPass1 & " " & AccessPass2
                             ' ALTER DATABASE PASSWORD runs only on the mode=12 connection, which
                             ' must also carry the current password to open.
-                            Dim TestAccess As OleDbConnection = New OleDbConnection(AdminAccessConnectionString & My.Forms.绿色笔记.AccessPassStr)
-                            TestAccess.Open()
-                            Dim TestCommand As OleDbCommand = New OleDbCommand(Str, TestAccess)
-                            TestCommand.ExecuteNonQuery()
-                            TestAccess.Dispose()
+                            ' Using disposes the exclusive connection even when the ALTER fails.
+                            Using TestAccess As OleDbConnection = New OleDbConnection(AdminAccessConnectionString & My.Forms.绿色笔记.AccessPassStr)
+                                TestAccess.Open()
+                                Dim TestCommand As OleDbCommand = New OleDbCommand(Str, TestAccess)
+                                TestCommand.ExecuteNonQuery()
+                            End Using
 
                             ' The shared strings switch to the new password only after the ALTER
                             ' succeeds, so later connections in the main form use it.
@@ -118,11 +119,11 @@ Public Class 密码确认
                         ' The old password is always null on this path. For example, "abc" gives
                         ' "ALTER DATABASE PASSWORD [abc] null".
                         Str = "ALTER DATABASE PASSWORD " & AccessPass1 & " " & "null"
-                        Dim TestAccess As OleDbConnection = New OleDbConnection(AdminAccessConnectionString)
-                        TestAccess.Open()
-                        Dim TestCommand As OleDbCommand = New OleDbCommand(Str, TestAccess)
-                        TestCommand.ExecuteNonQuery()
-                        TestAccess.Dispose()
+                        Using TestAccess As OleDbConnection = New OleDbConnection(AdminAccessConnectionString)
+                            TestAccess.Open()
+                            Dim TestCommand As OleDbCommand = New OleDbCommand(Str, TestAccess)
+                            TestCommand.ExecuteNonQuery()
+                        End Using
 
                         My.Forms.绿色笔记.AccessPassStr = ";jet oledb:database Password =" & TextBox_Pass.Text
                         My.Forms.绿色笔记.AccessConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & My.Application.Info.DirectoryPath & "\" & My.Forms.绿色笔记.AccessDB & ".mdb;Persist Security Info=False" & My.Forms.绿色笔记.AccessPassStr
@@ -146,11 +147,11 @@ Public Class 密码确认
                         Str = "ALTER DATABASE PASSWORD " & "null" & " " & AccessPass1
                         ' This opens with the password stored at login, not the one typed here;
                         ' the typed one is only used as the old password in the statement.
-                        Dim TestAccess As OleDbConnection = New OleDbConnection(AdminAccessConnectionString & My.Forms.绿色笔记.AccessPassStr)
-                        TestAccess.Open()
-                        Dim TestCommand As OleDbCommand = New OleDbCommand(Str, TestAccess)
-                        TestCommand.ExecuteNonQuery()
-                        TestAccess.Dispose()
+                        Using TestAccess As OleDbConnection = New OleDbConnection(AdminAccessConnectionString & My.Forms.绿色笔记.AccessPassStr)
+                            TestAccess.Open()
+                            Dim TestCommand As OleDbCommand = New OleDbCommand(Str, TestAccess)
+                            TestCommand.ExecuteNonQuery()
+                        End Using
 
                         My.Forms.绿色笔记.AccessConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & My.Application.Info.DirectoryPath & "\" & My.Forms.绿色笔记.AccessDB & ".mdb;Persist Security Info=False"
                         ' The key is kept with an empty value, matching what login stores when the

@@ -14,7 +14,7 @@ Public Class 提交评论
         Try
             Dim client As New Net.WebClient
             client.Headers.Add("Content-Type", "application/x-www-form-urlencoded")
-            client.Headers.Add("UserAgent", "Mozilla/5.0(iPad; U; CPU iPhone OS 3_2 like Mac OS X; en-us) AppleWebKit/531.21.10 (KHTML, like Gecko) Version/4.0.4 Mobile/7B314 Safari/531.21.10)") '伪装浏览器
+            client.Headers.Add("User-Agent", "Mozilla/5.0(iPad; U; CPU iPhone OS 3_2 like Mac OS X; en-us) AppleWebKit/531.21.10 (KHTML, like Gecko) Version/4.0.4 Mobile/7B314 Safari/531.21.10)") '伪装浏览器
             client.Encoding = System.Text.Encoding.UTF8
             client.UploadString("http://share.notes.example", "POST", "appname=MyNote&lastver=" + HttpUtility.UrlEncode(My.Application.Info.Version.ToString, System.Text.Encoding.UTF8) + "&appnews=" + HttpUtility.UrlEncode(TextBox_Comment.Text, System.Text.Encoding.UTF8))
             MsgBox("感谢您的评价！", vbInformation, "提交评论")

@@ -1,8 +1,8 @@
 /* Stand-in for the Win32 calls of the program (kernel32, user32, shell32), which do not exist
  * under Mono on Linux. part.exe.config maps the three DLL names to this library.
  * SetProcessWorkingSetSize trims the heap; RegisterHotKey and UnregisterHotKey only report
- * success, as X11 has no such global hotkeys; SHFileOperation with FO_DELETE moves each file into
- * the freedesktop trash. */
+ * success, as X11 has no such global hotkeys; SHFileOperationW (shell32 has only the A and W
+ * forms) with FO_DELETE moves each file into the freedesktop trash. */
 #define _GNU_SOURCE
 #include <errno.h>
 #include <limits.h>
@@ -114,7 +114,7 @@ static int trash(const char *path)
     }
 }
 
-int SHFileOperation(SHFILEOPSTRUCTW *op)
+int SHFileOperationW(SHFILEOPSTRUCTW *op)
 {
     char path[PATH_MAX];
     const uint16_t *s = op->pFrom;

@@ -9,9 +9,13 @@ Public Class CatalogTests
                Main.TreeView_Cata.SelectedNode = Main.TreeView_Cata.Nodes(0)
                Main.新建目录NToolStripMenuItem.PerformClick()
                Assert.Equal("新目录", Main.TreeView_Cata.SelectedNode.Text)
+               ' 文件 → 新建 has Ctrl+N of its own; Ctrl+O is 打开's.
+               Main.TreeView_Cata.SelectedNode = Main.TreeView_Cata.Nodes(0)
+               GetType(Form).GetMethod("ProcessCmdKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {New Message With {.Msg = &H100, .HWnd = Main.Handle}, Keys.Control Or Keys.N})
+               Assert.Equal("新记录", Main.TreeView_Cata.SelectedNode.Text)
            End Sub)
-        Assert.Equal({"烂笔头", "烂笔头"}, Query("Note", "SELECT 目录 FROM 记录").Cast(Of String))
-        Assert.Equal({2L, 0L}, Query("Note", "SELECT 图标 FROM 记录").Cast(Of Long))
+        Assert.Equal({"烂笔头", "烂笔头", "烂笔头"}, Query("Note", "SELECT 目录 FROM 记录").Cast(Of String))
+        Assert.Equal({2L, 0L, 2L}, Query("Note", "SELECT 图标 FROM 记录").Cast(Of Long))
     End Sub
 
     <Fact>

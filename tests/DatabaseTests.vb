@@ -42,6 +42,15 @@ Public Class DatabaseTests
         Assert.Equal({"修改密码", "Not a valid password."}, Seen)
         Seen = Dialogs(Sub() Main.清除密码QToolStripMenuItem.PerformClick(), Type("xyz"))
         Assert.Equal({"清除密码", "密码已经清除，当前密码为空"}, Seen)
+        ' A lock file that another program keeps holds the dialog back only for a while.
+        Dim Lock = IO.Path.Combine(Folder, "Note.ldb")
+        IO.File.WriteAllText(Lock, "")
+        Try
+            Seen = Dialogs(Sub() Main.清除密码QToolStripMenuItem.PerformClick())
+        Finally
+            IO.File.Delete(Lock)
+        End Try
+        Assert.Equal({"清除密码", "当前密码为空，无需清除"}, Seen)
         UI(Sub()
                Main.GetAllDB()
                Main.PassWordTest()

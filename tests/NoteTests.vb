@@ -19,6 +19,21 @@ Public Class NoteTests
                Main.TreeView_Cata.SelectedNode = Live(Main, B)
                Main.TreeView_Cata.SelectedNode = Live(Main, A)
                Assert.Equal("kept", Main.ConText.Text.TrimEnd())
+               Main.ConText.Text = "unsaved"
+           End Sub)
+        ' An auto-save that cannot reach the database says why and leaves the note unsaved.
+        Dim Db = IO.Path.Combine(Folder, "Note.mdb")
+        Dim Seen As List(Of String)
+        IO.File.Move(Db, Db & ".away")
+        Try
+            Seen = Dialogs(Sub() Raise(Main.Timer_AutoSave, "OnTick", EventArgs.Empty))
+        Finally
+            IO.File.Move(Db & ".away", Db)
+        End Try
+        Assert.Equal(2, Seen.Count)
+        UI(Sub()
+               Assert.StartsWith("总字数", Main.总字数ToolStripStatusLabel.Text)
+               Assert.True(Main.保存SToolStripButton.Enabled)
            End Sub)
     End Sub
 
