@@ -225,7 +225,7 @@ Public Class 密码确认
             TextBox_NewPass.Text = ""
             Select Case Me.Text
                 Case "密码"
-                    T1()
+                    单框UI()
                 Case "修改密码"
                     Try
                         ' A successful open with no password means the database is unprotected, so
@@ -234,10 +234,10 @@ Public Class 密码确认
                         Dim TestAccess As OleDbConnection = New OleDbConnection(TestAccessConnectionString)
                         TestAccess.Open()
                         TestAccess.Dispose()
-                        T1()
+                        单框UI()
                         Label1.Text = "当前密码为空，请输入新密码:"
                     Catch ex As Exception
-                        T2()
+                        双框UI()
                         Label1.Text = "请输入旧密码:"
                     End Try
                 Case "清除密码"
@@ -250,7 +250,7 @@ Public Class 密码确认
                         MsgBox("当前密码为空，无需清除")
                         Me.Close()
                     Catch ex As Exception
-                        T1()
+                        单框UI()
                         Label1.Text = "请输入密码:"
                     End Try
                 Case Else
@@ -264,7 +264,7 @@ Public Class 密码确认
     ''' This is the single-box layout. With TextBox_Pass at top 30 and height 21, the buttons sit at
     ''' 59 and the form height is 59 + 24 + 40 = 123.
     ''' </summary>
-    Sub T1()
+    Sub 单框UI()
         Label2.Visible = False
         TextBox_NewPass.Visible = False
 
@@ -280,7 +280,7 @@ Public Class 密码确认
     ''' This is the two-box layout. With TextBox_NewPass at top 69, the buttons sit at 98 and the
     ''' form height is 162.
     ''' </summary>
-    Sub T2()
+    Sub 双框UI()
         Label2.Visible = True
         TextBox_NewPass.Visible = True
 

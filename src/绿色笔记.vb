@@ -354,7 +354,7 @@ Partial Public Class 绿色笔记
         If TreeView_Cata.SelectedNode.PrevVisibleNode Is Nothing Then Exit Sub
         TreeView_Cata.SelectedNode = TreeView_Cata.SelectedNode.PrevVisibleNode
     End Sub
-    Private Sub NodeFro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 下一节ToolStripStatusLabel.Click '下个节点
+    Private Sub NodeNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 下一节ToolStripStatusLabel.Click '下个节点
         If Tab_Tree.SelectedIndex <> 0 Then Exit Sub
         If TreeView_Cata.SelectedNode.NextVisibleNode Is Nothing Then Exit Sub
         TreeView_Cata.SelectedNode = TreeView_Cata.SelectedNode.NextVisibleNode
@@ -393,13 +393,13 @@ Partial Public Class 绿色笔记
             Me.Cursor = Cursors.Default
         End If
     End Sub
-    Sub ExText(ByVal AllNodes As TreeNode, ByVal PathStr As String) '导出文段
+    Sub ExText(ByVal ParentNode As TreeNode, ByVal PathStr As String) '导出文段
         进度ToolStripProgressBar.Value = 0
         Dim ChildNode As TreeNode
-        For Each ChildNode In AllNodes.Nodes
+        For Each ChildNode In ParentNode.Nodes
             当前ToolStripStatusLabel.Text = "当前：" & ChildNode.Text
             Me.Refresh()
-            进度ToolStripProgressBar.Maximum = AllNodes.Nodes.Count
+            进度ToolStripProgressBar.Maximum = ParentNode.Nodes.Count
             If 进度ToolStripProgressBar.Value < 进度ToolStripProgressBar.Maximum Then 进度ToolStripProgressBar.Value += 1
             Dim ConAccess As OleDbConnection '读取文本
             Dim AccessAdp As OleDbDataAdapter

@@ -82,7 +82,7 @@ Partial Public Class 绿色笔记
 
     End Sub
 #End Region
-#Region "节点内容包括：ReadNode  WriteNode CheckPath"
+#Region "分割记录"
     Private Sub 分割记录FToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 分割记录FToolStripMenuItem.Click '功能转移
         ' Splitting works only in record mode (tab 0).
         If Tab_Tree.SelectedIndex <> 0 Then  '判定是记录模式
@@ -198,13 +198,13 @@ Partial Public Class 绿色笔记
     ''' <summary>
     ''' Only resets the record's picture flag. Rows in 图库 are left in place.
     ''' </summary>
-    Public Sub DelPic(NodePath As String)  '根据指定节点移除照片
+    Public Sub DelPic(NodeID As String)  '根据指定节点移除照片
         Try
             Dim comm As String = "UPDATE 记录 SET 照片=0 WHERE 编号=?"
             Dim OleDbConnection1 As New OleDbConnection(AccessConnectionString)
             OleDbConnection1.Open()
             Dim OleDbCommand1 As New OleDbCommand(comm, OleDbConnection1)
-            OleDbCommand1.Parameters.AddWithValue("?", CInt(NodePath))
+            OleDbCommand1.Parameters.AddWithValue("?", CInt(NodeID))
             OleDbCommand1.ExecuteNonQuery()
             OleDbConnection1.Close()
         Catch ex As Exception

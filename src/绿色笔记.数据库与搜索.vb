@@ -151,7 +151,7 @@ Partial Public Class 绿色笔记
 #End Region
 
 #Region "搜索框全选"
-    Private Sub TextBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FindText.Click
+    Private Sub TextBox_FindText_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FindText.Click
         TextBox_FindText.SelectAll()
     End Sub
 #End Region
@@ -418,7 +418,7 @@ Partial Public Class 绿色笔记
                     TreeView_Cata.Nodes(0).Collapse()
                     TreeView_Cata.Nodes(0).Expand()
                 Catch ex As Exception
-                    密码确认.T1()
+                    密码确认.单框UI()
                     密码确认.Label1.Text = "请输入密码："
                     密码确认.Text = AccessDB
                     密码确认.ShowDialog()
@@ -591,7 +591,7 @@ Partial Public Class 绿色笔记
             testcon.Open()
             testcon.Close()
         Catch ex As Exception
-            密码确认.T1()
+            密码确认.单框UI()
             密码确认.Label1.Text = "请输入密码："
             密码确认.Text = "密码"
             密码确认.ShowDialog()
@@ -612,7 +612,7 @@ Partial Public Class 绿色笔记
     End Sub
 #End Region
 
-    '16.检测重复运行窗体并返回
+    '检测重复运行窗体并返回
     Shared Function RunningInstance() As Boolean
         Dim currentProcess As Process = Process.GetCurrentProcess()
         'Get applications with same process name

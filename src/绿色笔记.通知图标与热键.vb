@@ -94,7 +94,7 @@ Partial Public Class 绿色笔记
     Private Sub Notify_联系作者_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Notify_联系作者.Click
         帮助信息.ShowDialog()
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub HotKey_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '第一个参数存放标识句柄，第二个参数存放热键标识，第三个开关修饰键，第四个存放规定热键虚拟键值
         RegisterHotKey(Handle, 1, 0, Keys.F4)
         RegisterHotKey(Handle, 2, 2, Keys.D1)
@@ -104,7 +104,7 @@ Partial Public Class 绿色笔记
         RegisterHotKey(Handle, 6, 1, Keys.D4)
         RegisterHotKey(Handle, 7, 1, Keys.D3)
     End Sub
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub HotKey_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         '第一个参数存放标识句柄，第二个参数存放热键标识
         UnRegisterHotKey(Handle, 1)
         UnRegisterHotKey(Handle, 2)
@@ -138,12 +138,12 @@ Partial Public Class 绿色笔记
         ' Every message, hotkeys included, still reaches the base handler.
         MyBase.WndProc(m) '调用默认方法处理
     End Sub
-    Sub CopyPest(ByVal InStr As RichTextBox)  '粘贴功能
+    Sub CopyPaste(ByVal Box As RichTextBox)  '粘贴功能
         ' The whole box replaces the clipboard contents. The paste then goes to whichever control
         ' has focus, not necessarily this box.
-        InStr.SelectAll()
-        InStr.Copy()
-        InStr.SelectionLength = 0
+        Box.SelectAll()
+        Box.Copy()
+        Box.SelectionLength = 0
         SendKeys.SendWait("^v")
     End Sub
     Private Sub 帮助HToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 帮助HToolStripMenuItem.Click
