@@ -23,12 +23,12 @@ Module ModuleRecycleBin
     Public Function DeleteToRecycleBin(ByVal path As String) As Integer
         Dim shfop As New SHFILEOPSTRUCT()
         With shfop
-            .wFunc = Convert.ToUInt32(FO_DELETE)
+            .wFunc = FO_DELETE
             ' pFrom must end in two nulls. The marshaller adds one, and vbNullChar supplies the
             ' other.
             .pFrom = path & vbNullChar
             .pTo = Nothing
-            .fFlags = Convert.ToUInt16(FOF_ALLOWUNDO Or FOF_NOCONFIRMATION)
+            .fFlags = FOF_ALLOWUNDO Or FOF_NOCONFIRMATION
         End With '操作
         ' Zero means success. Any other value is an error code.
         DeleteToRecycleBin = SHFileOperation(shfop)

@@ -195,13 +195,13 @@ Public Class 密码确认
 
     Private Sub TextBox_Pass_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox_Pass.KeyPress
         ' Enter submits from either box, the same as the OK button.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = vbCr Then
             PassWord()
         End If
     End Sub
 
     Private Sub TextBox_NewPass_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox_NewPass.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = vbCr Then
             PassWord()
         End If
     End Sub

@@ -14,10 +14,9 @@ Public Class 检查更新
             F.Title = "保存"
             F.Filter = "所有文件|*.*"
             If Not F.ShowDialog = Windows.Forms.DialogResult.Cancel Then
-                Dim SavePath As String = F.FileName
                 ' Shows the progress UI, times out after 10000 ms, and overwrites any existing
                 ' file at the chosen path.
-                My.Computer.Network.DownloadFile(Label_Link.Text, SavePath, "", "", True, 10000, True)
+                My.Computer.Network.DownloadFile(Label_Link.Text, F.FileName, "", "", True, 10000, True)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)

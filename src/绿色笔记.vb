@@ -20,7 +20,7 @@ Partial Public Class 绿色笔记
     ''' is used.
     ''' </summary>
     Private Sub Form_GetKill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load '删除多实例
-        If Me.RunningInstance Then
+        If RunningInstance() Then
             Dim FilePath As String
             Dim IniStr As String
             IniStr = "Dim WshShell" & vbCrLf & _
@@ -109,18 +109,15 @@ Partial Public Class 绿色笔记
     End Sub
     Private Sub ConText_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ConText.DragDrop '拖动文件到文本框执行事件
         Try
-            Dim ImageList As String()
-            ImageList = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            Dim FileList As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
             ' Data that is not a file list just sets the Move effect and is left alone.
-            If ImageList Is Nothing Then
+            If FileList Is Nothing Then
                 e.Effect = DragDropEffects.Move
                 Exit Sub
             End If
             e.Effect = DragDropEffects.None
-            Dim ImageStr As String
             ' Only the first dropped file is opened.
-            ImageStr = ImageList.GetValue(0).ToString
-            OpenFile(ImageStr)
+            OpenFile(FileList(0))
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -165,9 +162,6 @@ Partial Public Class 绿色笔记
             ' A disabled button means no edits since the last save or load, so the RTF is not
             ' rewritten.
             If 保存SToolStripButton.Enabled = False Then Exit Sub
-            Dim Text1 As String
-            Text1 = ConText.Rtf
-
             Dim SaveCon As OleDbConnection
             SaveCon = New OleDbConnection(AccessConnectionString)
             Using SaveCon
@@ -175,7 +169,7 @@ Partial Public Class 绿色笔记
                 SaveStr = "UPDATE 记录 SET 文本=? WHERE 编号=?"
                 Dim AccessCmd As New OleDbCommand(SaveStr, SaveCon)
                 AccessCmd.Parameters.Add(New OleDbParameter)
-                AccessCmd.Parameters(0).Value = Text1
+                AccessCmd.Parameters(0).Value = ConText.Rtf
                 AccessCmd.Parameters.Add("?", OleDbType.Double).Value = CDbl(TreeView_Cata.SelectedNode.Name)
                 AccessCmd.ExecuteNonQuery()
             End Using
@@ -311,9 +305,7 @@ Partial Public Class 绿色笔记
             OneOpenFileDialog.Title = "打开"
             OneOpenFileDialog.Filter = "文本文档|*.txt|Rtf文档|*.rtf|图片文件|*.jpg;*.gif;*.png;*.bmp|所有文件|*.*"
             If OneOpenFileDialog.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
-                Dim Path As String
-                Path = (OneOpenFileDialog.FileName)
-                OpenFile(Path)
+                OpenFile(OneOpenFileDialog.FileName)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -328,9 +320,7 @@ Partial Public Class 绿色笔记
             OneSaveFileDialog.Title = "保存"
             OneSaveFileDialog.Filter = "文本文档|*.txt|Rtf文档|*.rtf"
             If OneSaveFileDialog.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
-                Dim FileName As String
-                FileName = (OneSaveFileDialog.FileName)
-                SaveFile(FileName)
+                SaveFile(OneSaveFileDialog.FileName)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -127,7 +127,6 @@ Partial Public Class 绿色笔记
     End Sub
 
     Private Sub 添加照片AP_Click(sender As Object, e As EventArgs) Handles 添加照片AToolStripMenuItem.Click '节点照片处理代码
-        Dim SPath As String() '打开的文件对话框
         ' Dir returns "" when the last chosen file no longer exists, so a stale name is not
         ' offered again.
         If Dir(OneOpenFileDialog.FileName) = "" Then OneOpenFileDialog.FileName = ""
@@ -135,12 +134,11 @@ Partial Public Class 绿色笔记
         OneOpenFileDialog.Multiselect = True
         OneOpenFileDialog.Filter = "图片文件|*.jpg;*.gif;*.png;*.bmp|所有文件|*.*"
         If OneOpenFileDialog.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
-            SPath = OneOpenFileDialog.FileNames
             内容ToolStripProgressBar.Width = Status_ConText.Width '￣ワ￣ 进度条的宽度
             总字数ToolStripStatusLabel.Visible = False
             内容ToolStripProgressBar.Visible = True
             Me.Refresh()
-            AddPic(SPath, TreeView_Cata.SelectedNode.Name)
+            AddPic(OneOpenFileDialog.FileNames, TreeView_Cata.SelectedNode.Name)
             内容ToolStripProgressBar.Value = 0
             总字数ToolStripStatusLabel.Visible = True
             内容ToolStripProgressBar.Visible = False
@@ -362,10 +360,9 @@ Partial Public Class 绿色笔记
             OneSaveFileDialog.Title = "保存"
             OneSaveFileDialog.Filter = "图片文件|*.jpg;*.gif;*.png;*.bmp|所有文件|*.*"
             If OneSaveFileDialog.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
-                Dim SPath = OneSaveFileDialog.FileName
                 ' Image.Save with only a path writes the image's own format. The extension chosen
                 ' in the dialog does not convert it.
-                PictureNode.Image.Save(SPath)
+                PictureNode.Image.Save(OneSaveFileDialog.FileName)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)

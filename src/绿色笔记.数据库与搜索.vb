@@ -87,7 +87,6 @@ Partial Public Class 绿色笔记
                 Else
                     GetNodePath = "烂笔头" & "\" & GetNodePath
                 End If
-                GetNodePath = GetNodePath
             End If
         End If
     End Function
@@ -160,7 +159,7 @@ Partial Public Class 绿色笔记
     '搜索
     Private Sub TextBox_FindText_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox_FindText.KeyPress
         ' Only Enter starts a search. A blank box just clears earlier results.
-        If e.KeyChar <> Chr(13) Then
+        If e.KeyChar <> vbCr Then
             Exit Sub
         End If
         If TextBox_FindText.Text.Trim = "" Then
@@ -242,7 +241,6 @@ Partial Public Class 绿色笔记
             VerStr = My.Application.Info.Version.ToString
 
             '获取版本号
-            VerSourse = My.Application.Info.Version.ToString
             ' The reply is expected as fields separated by "|": field 1 is the version, 2 the
             ' update notes and 3 the link. A reply with fewer fields throws and ends in the
             ' message box.
@@ -310,14 +308,9 @@ Partial Public Class 绿色笔记
     Sub GetUrl(ByVal MainPage As String)
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim VerStr As String
-            ' 获取版本号
-            VerStr = My.Application.Info.Version.ToString
             ' 网络读取
-            Dim UrlString As String
-            UrlString = MainPage
             Dim url As Uri
-            url = New Uri(UrlString)
+            url = New Uri(MainPage)
             Dim myRequest As HttpWebRequest
             myRequest = DirectCast(WebRequest.Create(url), HttpWebRequest)
             myRequest.Method = "GET"

@@ -136,7 +136,7 @@ Partial Public Class 绿色笔记
             PictureNode.Image = Image.FromStream(New System.IO.MemoryStream(myPhoto, True), True)
             ' If the picture pane is collapsed to within 25 px of the bottom, it is opened to a
             ' third of the height, for example 600 gives 200.
-            If ConBoder.SplitterDistance > ConBoder.Height - 25 Then ConBoder.SplitterDistance = ConBoder.Height * 1 / 3
+            If ConBoder.SplitterDistance > ConBoder.Height - 25 Then ConBoder.SplitterDistance = ConBoder.Height / 3
         Catch ex As Exception
             MsgBox("读取图片出错" & vbCrLf & "信息：" & ex.Message, , "读取")
         End Try
@@ -277,7 +277,6 @@ Partial Public Class 绿色笔记
             SParentID = TreeView_Cata.SelectedNode.Name
         End If
         Dim SText As String = "新记录"
-        Dim NodePath As String = SParentID & "\" & SText
         Dim MyNoteD As New RichTextBox
         ' An empty RichTextBox still produces a minimal RTF document, so a new note is stored as
         ' RTF that ConText.Rtf can load.
@@ -311,7 +310,6 @@ Partial Public Class 绿色笔记
             SParentID = TreeView_Cata.SelectedNode.Name
         End If
         Dim SText As String = "新目录"
-        Dim MyNoteD As New RichTextBox
         Dim SConT As String = ""
         AddNode(SParentID, SText, SConT, 0, 1)
         TreeView_Cata.SelectedNode.Nodes.Add(SText)
@@ -332,7 +330,6 @@ Partial Public Class 绿色笔记
         If TreeView_Cata.SelectedNode Is Nothing Then Exit Sub
         ' Level 0 is the root, which has no row in 记录.
         If TreeView_Cata.SelectedNode.Level = 0 Then Exit Sub
-        Dim SNodeID As String = TreeView_Cata.SelectedNode.Name
         Try
             ' Saving happens only while the save button is enabled. ReadNode disables it after
             ' each load.

@@ -66,7 +66,7 @@ Partial Public Class 绿色笔记
             ' Below 25 the panel counts as collapsed. It expands to a third of the height, for
             ' example 200 for a height of 600.
             If ConBoder.SplitterDistance < 25 Then
-                ConBoder.SplitterDistance = ConBoder.Height * 1 / 3 '展开
+                ConBoder.SplitterDistance = ConBoder.Height / 3 '展开
             Else
                 ConBoder.SplitterDistance = 0 '折叠
             End If
@@ -355,9 +355,7 @@ Partial Public Class 绿色笔记
             OneOpenFileDialog.Title = "插入"
             OneOpenFileDialog.Filter = "图片文件|*.jpg;*.gif;*.png;*.bmp|所有文件|*.*"
             If OneOpenFileDialog.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
-            Dim PicStr As String
-            PicStr = OneOpenFileDialog.FileName
-            OpenFile(PicStr)
+            OpenFile(OneOpenFileDialog.FileName)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
